@@ -1,0 +1,114 @@
+using System;
+using System.Data;
+using System.Collections.Generic;
+using MELSALIN.IDAL;
+using MELSALIN.DALFactory;
+using MELSALIN.Model;
+namespace MELSALIN.BLL
+{
+	/// <summary>
+	///套餐订单提成设置
+	/// </summary>
+	public class DeductSetupSingleOrder
+	{
+		private readonly IDeductSetupSingleOrder dal=DataAccess.CreateDeductSetupSingleOrder();
+		public DeductSetupSingleOrder()
+		{}
+        /// <summary>
+        /// 转义SQL字符串中的单引号
+        /// </summary>
+        private static string EscapeSql(string value)
+        {
+            return value == null ? null : value.Replace("'", "''");
+        }
+        /// <summary>
+        /// 获取最大的ID
+        /// </summary>
+        /// <returns></returns>
+        public string GetMaxID()
+        {
+            ServerParameter ServerParameterBll = new ServerParameter();
+            string strGetMaxID;
+            do
+            {
+                strGetMaxID = ServerParameterBll.GetServerDateTimeString();
+            } while (dal.Exists(strGetMaxID));
+            return strGetMaxID;
+        }
+
+		/// <summary>
+		/// 是否存在记录
+		/// </summary>
+		public bool Exists(string DeductID)
+		{
+			return dal.Exists(DeductID);
+		}
+		/// <summary>
+		/// 增加记录
+		/// </summary>
+		public void Add(MELSALIN.Model.DeductSetupSingleOrder model)
+		{
+			dal.Add(model);
+		}
+		/// <summary>
+		/// 修改记录
+		/// </summary>
+		public void Update(MELSALIN.Model.DeductSetupSingleOrder model)
+		{
+			dal.Update(model);
+		}
+		/// <summary>
+		/// 删除记录
+		/// </summary>
+		public void Delete(string DeductID)
+		{
+			dal.Delete(DeductID);
+		}
+		/// <summary>
+		/// 得到一个对象实体
+		/// </summary>
+		public MELSALIN.Model.DeductSetupSingleOrder GetModel(string DeductID)
+		{
+			return dal.GetModel(DeductID);
+		}
+		/// <summary>
+		/// 获得记录列表
+		/// </summary>
+		public System.Data.DataSet GetDataSet(string strWhere)
+		{
+			return dal.GetDataSet(strWhere);
+		}
+		/// <summary>
+		/// 获得所有记录
+		/// </summary>
+		public System.Data.DataSet GetAllDataSet()
+		{
+			return dal.GetDataSet("");
+		}
+		/// <summary>
+		/// 获得记录列表
+		/// </summary>
+		public IList<MELSALIN.Model.DeductSetupSingleOrder> GetList(string strWhere)
+		{
+			return dal.GetList(strWhere);
+		}
+
+        /// <summary>
+        /// 获得记录列表
+        /// </summary>
+        /// <param name="MdlUsers">用户</param>
+        /// <returns></returns>
+        public IList<MELSALIN.Model.DeductSetupSingleOrder> GetList(MELSALIN.Model.Users MdlUsers)
+        {
+            return dal.GetList(string.Format("ShopID = '{0}'", EscapeSql(MdlUsers.ShopID)));
+        }
+
+		/// <summary>
+		/// 获得所有记录
+		/// </summary>
+		public IList<MELSALIN.Model.DeductSetupSingleOrder> GetAllList()
+		{
+			return GetList("");
+		}
+	}
+}
