@@ -88,7 +88,7 @@ Public Class DateConvert
             Next
         End If
         nTotalDays = nTotalDays + d
-        mvarDate = DateAdd(DateInterval.Day, nTotalDays, #1/1/1900#)
+        mvarDate = DateAdd(DateInterval.Day, nTotalDays, #1/30/1900#)
         mvarsYear = Year(mvarDate)
         mvarsMonth = Month(mvarDate)
         mvarsDay = Day(mvarDate)
@@ -107,9 +107,9 @@ Public Class DateConvert
         mvarsDay = d
         nLeapMonth = 0
         nTemp = 0
-        ' This must use the same 1/1/1900 epoch that lInitDate adds its count to, so the two
+        ' This must use the same 1/30/1900 epoch (the day before lunar 1900-01-01) that lInitDate adds its count to, so the two
         ' conversions stay inverses.
-        nTotalDays = GLDate.ToOADate - (#1/1/1900#).ToOADate
+        nTotalDays = GLDate.ToOADate - (#1/30/1900#).ToOADate
         For nCounter = 1900 To 2049
             nTemp = lYearDays(nCounter)
             nTotalDays = nTotalDays - nTemp
