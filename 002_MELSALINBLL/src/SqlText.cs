@@ -27,5 +27,14 @@ namespace MELSALIN.BLL
             // output uses invariant format, so "12.5" stays "12.5" with a dot separator.
             return value == null ? value : decimal.Parse(value).ToString(CultureInfo.InvariantCulture);
         }
+        /// <summary>
+        /// 转义字符串常量中的单引号
+        /// </summary>
+        internal static string Quote(string value)
+        {
+            // Null passes through as null; otherwise each single quote is doubled so the value
+            // stays inside one quoted string literal.
+            return value == null ? null : value.Replace("'", "''");
+        }
     }
 }

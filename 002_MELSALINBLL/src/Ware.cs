@@ -276,20 +276,4 @@ namespace MELSALIN.BLL
 
         #endregion
     }
-
-    /// <summary>
-    /// SQL字符串值处理
-    /// </summary>
-    internal static class SqlText
-    {
-        /// <summary>
-        /// 转义字符串中的单引号
-        /// </summary>
-        public static string Escape(string value)
-        {
-            // Doubles each single quote, for example ab'c becomes ab''c, so the value stays inside
-            // its quoted SQL literal. Null stays null.
-            return value == null ? null : value.Replace("'", "''");
-        }
-    }
 }
