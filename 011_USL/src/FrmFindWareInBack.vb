@@ -6,9 +6,9 @@ Imports DevExpress.XtraEditors.Controls
 Imports C1.Win.C1FlexGrid
 
 Public Class FrmFindWareInBack
-    Dim MyBllWareInBack As New WareInBack
-    Dim MyBllWareInBackDetail As New WareInBackDetail
-    Dim MyBllProvide As New Provide
+    Dim MyBllWareInBack As New MELSALIN.BLL.WareInBack
+    Dim MyBllWareInBackDetail As New MELSALIN.BLL.WareInBackDetail
+    Dim MyBllProvide As New MELSALIN.BLL.Provide
 
     Private Sub FrmFindWareInBack_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '供应商绑定

@@ -1,0 +1,46 @@
+Imports MELSALIN
+
+''' <summary>启动: 启动画面的试用检查 → 登录 → 主窗体</summary>
+<Collection("db")>
+Public Class StartTests
+
+    <Fact>
+    Public Sub FirstUse_ShowsTrialMessage_ThenLoginOpensMainForm()
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim splash As New USL.FrmSplashScreen
+                   splash.Show()
+                   Assert.True(r.WaitFor(Function() UiRunner.Open(Of USL.FrmLoginForm)() IsNot Nothing), "登录窗体没有打开")
+                   Assert.True(splash.IsDisposed)
+                   Assert.NotNull(UiRunner.Open(Of USL.FrmReg)())
+
+                   Dim login As USL.FrmLoginForm = UiRunner.Open(Of USL.FrmLoginForm)()
+                   UiRunner.Find(Of TextBox)(login, "TxtPassword").Text = ""
+                   UiRunner.Find(Of Button)(login, "BtnOk").PerformClick()
+                   Assert.True(r.WaitFor(Function() UiRunner.Open(Of USL.FrmMain)() IsNot Nothing), "主窗体没有打开")
+                   Assert.True(login.IsDisposed)
+               End Sub)
+
+        Assert.Equal(New String() {"注册提醒"}, ui.Captions.ToArray())
+        '首次使用: 安装日期记为昨天，今天的使用次数为 0
+        Dim user As Model.Users = New BLL.Users().GetModel()
+        Assert.Equal(Today.AddDays(-1), user.SetupDate)
+        Assert.Equal(0, user.TodayTryTimes)
+    End Sub
+
+    <Fact>
+    Public Sub Login_WrongPassword_IsRefused()
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim login As New USL.FrmLoginForm
+                   login.Show()
+                   UiRunner.Find(Of TextBox)(login, "TxtPassword").Text = "不对的密码"
+                   UiRunner.Find(Of Button)(login, "BtnOk").PerformClick()
+                   r.WaitFor(Function() False, 1)
+                   Assert.True(login.Visible)
+                   Assert.Null(UiRunner.Open(Of USL.FrmMain)())
+               End Sub)
+
+        Assert.Equal(New String() {"登录失败"}, ui.Captions.ToArray())
+    End Sub
+End Class

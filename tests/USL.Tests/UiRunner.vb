@@ -1,0 +1,60 @@
+Imports System.Threading
+
+''' <summary>
+''' 在一个独立的界面线程上运行窗体 (VB 默认实例按线程保存)。运行期间一个定时器回答程序弹出的
+''' 消息框: 记下它的标题并单击它的第一个按钮 (Mono 的消息框是 Application.OpenForms 里的一个窗体)，
+''' 程序的行为不变，只是测试不会停在模式对话框上。结束时释放本线程打开的窗体。
+''' </summary>
+Public Class UiRunner
+    Public ReadOnly Captions As New List(Of String)
+
+    Public Sub Run(ByVal body As Action(Of UiRunner))
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
+                                AddHandler answer.Tick, AddressOf AnswerBoxes
+                                answer.Start()
+                                Try
+                                    body(Me)
+                                Catch ex As Exception
+                                    failure = ex
+                                Finally
+                                    answer.Stop()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        f.Dispose()
+                                    Next
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        If Not t.Join(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("界面线程没有结束")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub AnswerBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                Captions.Add(f.Text)
+                f.Controls.OfType(Of Button)().First().PerformClick()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>处理消息直到条件成立或超时</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until condition() OrElse Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return condition()
+    End Function
+
+    Public Shared Function Open(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+    End Function
+
+    Public Shared Function Find(Of T As Control)(ByVal owner As Control, ByVal name As String) As T
+        Return CType(owner.Controls.Find(name, True).Single(), T)
+    End Function
+End Class
