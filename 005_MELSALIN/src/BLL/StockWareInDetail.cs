@@ -2,6 +2,7 @@ using System;
 using System.Data;
 using System.Collections.Generic;
 using MELSALIN.Model;
+using MELSALIN.Common;
 using MELSALIN.DBUtility;//Please add references
 namespace MELSALIN.BLL
 {

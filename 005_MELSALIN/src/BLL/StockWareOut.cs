@@ -5,6 +5,7 @@ using System.Windows.Forms;
 using System.Data.SqlClient;
 
 using MELSALIN.Model;
+using MELSALIN.Common;
 using MELSALIN.DBUtility;//Please add references
 namespace MELSALIN.BLL
 {

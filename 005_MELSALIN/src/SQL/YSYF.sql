@@ -80,8 +80,8 @@ GO
 -- 客户往来款:OrderType 0 应收款,1 实收款,2 应退款,3 退款
 CREATE TABLE [dbo].[CustomerMoney] (
 	[ID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
-	[OrderID] [varchar] (13) COLLATE Chinese_PRC_CI_AS NOT NULL ,
-	[ParentOrderID] [varchar] (13) COLLATE Chinese_PRC_CI_AS NULL ,
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[ParentOrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
 	[CustomerID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL ,
 	[MoneyDate] [datetime] NOT NULL ,
 	[PayMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
@@ -98,8 +98,8 @@ GO
 -- 供应商往来款:OrderType 0 应付款,1 实付款,2 应退款,3 退款
 CREATE TABLE [dbo].[ProvideMoney] (
 	[ID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
-	[OrderID] [varchar] (13) COLLATE Chinese_PRC_CI_AS NOT NULL ,
-	[ParentOrderID] [varchar] (13) COLLATE Chinese_PRC_CI_AS NULL ,
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[ParentOrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
 	[ProvideID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL ,
 	[MoneyDate] [datetime] NOT NULL ,
 	[PayMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
@@ -249,3 +249,176 @@ END
 GO
 
 -- ==== documents and stock (the documents part writes below this line) ====
+
+-- 采购单:ShouldMoney 应付款,FirstMoney 实付款,ComeAndGoShouldMoney 上期应付款
+CREATE TABLE [dbo].[WareIn] (
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[ProvideID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[OrderDate] [datetime] NOT NULL ,
+	[OrderMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ShouldMoney] [money] NOT NULL DEFAULT 0 ,
+	[FirstMoney] [money] NOT NULL DEFAULT 0 ,
+	[MoneyDate] [datetime] NOT NULL ,
+	[PayMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ReceiptMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayType] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayTicketID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Remark] [varchar] (500) COLLATE Chinese_PRC_CI_AS NULL ,
+	[WhetherOver] [bit] NOT NULL DEFAULT 0 ,
+	[ComeAndGoShouldMoney] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL
+)
+GO
+
+-- 采购单明细
+CREATE TABLE [dbo].[WareInDetail] (
+	[ID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareName] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Unit] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Material] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Spec] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Price] [money] NOT NULL DEFAULT 0 ,
+	[Amount] [float] NOT NULL DEFAULT 0
+)
+GO
+
+-- 采购退货单:ShouldMoney 应退款,FirstMoney 已退款
+CREATE TABLE [dbo].[WareInBack] (
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[ProvideID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[OrderDate] [datetime] NOT NULL ,
+	[OrderMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ShouldMoney] [money] NOT NULL DEFAULT 0 ,
+	[FirstMoney] [money] NOT NULL DEFAULT 0 ,
+	[MoneyDate] [datetime] NOT NULL ,
+	[PayMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ReceiptMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayType] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayTicketID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Remark] [varchar] (500) COLLATE Chinese_PRC_CI_AS NULL ,
+	[WhetherOver] [bit] NOT NULL DEFAULT 0 ,
+	[ComeAndGoShouldMoney] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL
+)
+GO
+
+-- 采购退货单明细
+CREATE TABLE [dbo].[WareInBackDetail] (
+	[ID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareName] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Unit] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Material] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Spec] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Price] [money] NOT NULL DEFAULT 0 ,
+	[Amount] [float] NOT NULL DEFAULT 0
+)
+GO
+
+-- 销售单:ShouldMoney 应收款,FirstMoney 实收款,ComeAndGoShouldMoney 上期应收款
+CREATE TABLE [dbo].[WareOut] (
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[CustomerID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[OrderDate] [datetime] NOT NULL ,
+	[OrderMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ShouldMoney] [money] NOT NULL DEFAULT 0 ,
+	[FirstMoney] [money] NOT NULL DEFAULT 0 ,
+	[MoneyDate] [datetime] NOT NULL ,
+	[PayMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ReceiptMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayType] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayTicketID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Remark] [varchar] (500) COLLATE Chinese_PRC_CI_AS NULL ,
+	[WhetherOver] [bit] NOT NULL DEFAULT 0 ,
+	[ComeAndGoShouldMoney] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL
+)
+GO
+
+-- 销售单明细
+CREATE TABLE [dbo].[WareOutDetail] (
+	[ID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareName] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Unit] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Material] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Spec] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Price] [money] NOT NULL DEFAULT 0 ,
+	[Amount] [float] NOT NULL DEFAULT 0
+)
+GO
+
+-- 销售退货单:ShouldMoney 应退款,FirstMoney 已退款
+CREATE TABLE [dbo].[WareOutBack] (
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[CustomerID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[OrderDate] [datetime] NOT NULL ,
+	[OrderMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ShouldMoney] [money] NOT NULL DEFAULT 0 ,
+	[FirstMoney] [money] NOT NULL DEFAULT 0 ,
+	[MoneyDate] [datetime] NOT NULL ,
+	[PayMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[ReceiptMoneyMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayType] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[PayTicketID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Remark] [varchar] (500) COLLATE Chinese_PRC_CI_AS NULL ,
+	[WhetherOver] [bit] NOT NULL DEFAULT 0 ,
+	[ComeAndGoShouldMoney] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL
+)
+GO
+
+-- 销售退货单明细
+CREATE TABLE [dbo].[WareOutBackDetail] (
+	[ID] [varchar] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[OrderID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareName] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Unit] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Material] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Spec] [varchar] (50) COLLATE Chinese_PRC_CI_AS NULL ,
+	[Price] [money] NOT NULL DEFAULT 0 ,
+	[Amount] [float] NOT NULL DEFAULT 0
+)
+GO
+
+-- 物品入库单(明细表 StockWareInDetail 由 DAL.StockWareInDetail 自建):SoruceBillID 为来源单据号(采购单、销售退货单自动入库)
+CREATE TABLE [dbo].[StockWareIn] (
+	[OrderID] [char] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[BillID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[SourceBillName] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[SoruceBillID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[ProduceDepartment] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[CheckDate] [datetime] NOT NULL ,
+	[CheckMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[DealDate] [datetime] NOT NULL ,
+	[DealMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Remark] [varchar] (500) COLLATE Chinese_PRC_CI_AS NOT NULL
+)
+GO
+
+-- 库存盘点单
+CREATE TABLE [dbo].[StockCheck] (
+	[OrderID] [char] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[BillID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[CheckDate] [datetime] NOT NULL ,
+	[CheckMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[DealDate] [datetime] NOT NULL ,
+	[DealMan] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Remark] [varchar] (500) COLLATE Chinese_PRC_CI_AS NOT NULL
+)
+GO
+
+-- 库存盘点明细:CheckCount 盘点数量,StockCount 盘点前的库存数量
+CREATE TABLE [dbo].[StockCheckDetail] (
+	[ID] [char] (17) COLLATE Chinese_PRC_CI_AS NOT NULL PRIMARY KEY ,
+	[OrderID] [char] (17) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareID] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[WareName] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Unit] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Material] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[Spec] [varchar] (50) COLLATE Chinese_PRC_CI_AS NOT NULL ,
+	[CheckCount] [money] NOT NULL ,
+	[StockCount] [money] NOT NULL
+)
+GO
