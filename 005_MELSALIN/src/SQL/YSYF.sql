@@ -202,11 +202,18 @@ BEGIN
 	END
 	else
 	BEGIN
-		Set @sql = 'bcp "select ' + @fdname + ' from ' + @tbname
+		Declare @get nvarchar(4000), @data varbinary(max), @obj int
+		Set @get = N'select @data = ' + @fdname + N' from ' + @tbname
 		if @tj <> ''
-			Set @sql = @sql + ' where ' + @tj
-		Set @sql = @sql + '" queryout "' + @fname + '" -T -N'
-		exec master..xp_cmdshell @sql
+			Set @get = @get + N' where ' + @tj
+		exec sp_executesql @get, N'@data varbinary(max) output', @data output
+		exec sp_OACreate 'ADODB.Stream', @obj output
+		exec sp_OASetProperty @obj, 'Type', 1
+		exec sp_OAMethod @obj, 'Open'
+		exec sp_OAMethod @obj, 'Write', NULL, @data
+		exec sp_OAMethod @obj, 'SaveToFile', NULL, @fname, 2
+		exec sp_OAMethod @obj, 'Close'
+		exec sp_OADestroy @obj
 	END
 END
 GO
