@@ -34,7 +34,8 @@ namespace DataDynamics.ActiveReports.Export.Pdf
                 "<< /Type /Font /Subtype /Type0 /BaseFont /STSong-Light /Encoding /UniGB-UCS2-H /DescendantFonts [4 0 R] >>",
                 "<< /Type /Font /Subtype /CIDFontType0 /BaseFont /STSong-Light /CIDSystemInfo << /Registry (Adobe) /Ordering (GB1) /Supplement 2 >> /FontDescriptor 5 0 R /DW 1000 >>",
                 "<< /Type /FontDescriptor /FontName /STSong-Light /Flags 6 /FontBBox [-25 -254 1000 880] /ItalicAngle 0 /Ascent 880 /Descent -120 /CapHeight 880 /StemV 93 >>",
-                "<< /Producer " + Hex("ActiveReports stand-in") + " /Author " + Hex(Options.Author ?? "") + " >>"
+                "<< /Producer " + Hex("ActiveReports stand-in") + " /Author " + Hex(Options.Author ?? "") + " >>",
+                "<< /Type /Font /Subtype /Type1 /BaseFont /Helvetica /Encoding /WinAnsiEncoding >>"
             };
             var kids = new StringBuilder();
             foreach (Page page in document.Pages)
@@ -44,12 +45,12 @@ namespace DataDynamics.ActiveReports.Export.Pdf
                     foreach (PageItemText t in line)
                     {
                         float size = t.Size;
-                        float x = t.X * 72, y = pageH - t.Y * 72 - size;
-                        content.Append(string.Format(CultureInfo.InvariantCulture, "BT /F1 {0:0.##} Tf {1:0.##} {2:0.##} Td {3} Tj ET\n", size, x, y, HexText(t.Text)));
+                        float x = (t.X + t.Shift) * 72, y = pageH - t.Y * 72 - size;
+                        content.Append(string.Format(CultureInfo.InvariantCulture, "BT {0:0.##} {1:0.##} Td {2}ET\n", x, y, Runs(t.Text, size)));
                     }
                 objects.Add("<< /Length " + Encoding.ASCII.GetByteCount(content.ToString()) + " >>\nstream\n" + content + "endstream");
                 objects.Add(string.Format(CultureInfo.InvariantCulture,
-                    "<< /Type /Page /Parent 2 0 R /MediaBox [0 0 {0:0.##} {1:0.##}] /Resources << /Font << /F1 3 0 R >> >> /Contents {2} 0 R >>",
+                    "<< /Type /Page /Parent 2 0 R /MediaBox [0 0 {0:0.##} {1:0.##}] /Resources << /Font << /F1 3 0 R /F2 7 0 R >> >> /Contents {2} 0 R >>",
                     pageW, pageH, objects.Count));
                 kids.Append(objects.Count).Append(" 0 R ");
             }
@@ -78,6 +79,24 @@ namespace DataDynamics.ActiveReports.Export.Pdf
             s.Write(b, 0, b.Length);
         }
 
+        // ASCII runs in Helvetica (F2), the rest in the song font (F1); the text position moves on by itself.
+        private static string Runs(string text, float size)
+        {
+            var sb = new StringBuilder();
+            int i = 0;
+            while (i < text.Length)
+            {
+                bool ascii = text[i] >= 32 && text[i] < 127;
+                int j = i;
+                while (j < text.Length && (text[j] >= 32 && text[j] < 127) == ascii) j++;
+                string run = text.Substring(i, j - i);
+                sb.Append(string.Format(CultureInfo.InvariantCulture, "/F{0} {1:0.##} Tf ", ascii ? 2 : 1, size));
+                sb.Append(ascii ? "(" + run.Replace("\\", "\\\\").Replace("(", "\\(").Replace(")", "\\)") + ")" : HexText(run)).Append(" Tj ");
+                i = j;
+            }
+            return sb.ToString();
+        }
+
         // Text in the UCS-2 encoding of the font, as a hex string.
         private static string HexText(string text)
         {
@@ -91,7 +110,7 @@ namespace DataDynamics.ActiveReports.Export.Pdf
 
         internal class PageItemText
         {
-            public float X, Y, Size;
+            public float X, Y, Size, Shift;
             public string Text;
         }
 
@@ -105,7 +124,12 @@ namespace DataDynamics.ActiveReports.Export.Pdf
                     float size = i.Font.SizeInPoints;
                     // Vertically centred in the control's box, as the viewer draws it.
                     float top = i.Bounds.Top + Math.Max(0, (i.Bounds.Height - size / 72f) / 2);
-                    list.Add(new PageItemText { X = i.Bounds.Left, Y = top, Size = size, Text = i.Text });
+                    // Centred and right-aligned texts are placed by an estimate of their width.
+                    float width = 0;
+                    foreach (char c in i.Text) width += (c < 127 ? 0.55f : 1f) * size / 72f;
+                    float room = Math.Max(0, i.Bounds.Width - width);
+                    float shift = i.Alignment == System.Drawing.StringAlignment.Center ? room / 2 : i.Alignment == System.Drawing.StringAlignment.Far ? room : 0;
+                    list.Add(new PageItemText { X = i.Bounds.Left, Y = top, Size = size, Text = i.Text, Shift = shift });
                 }
                 yield return list;
             }

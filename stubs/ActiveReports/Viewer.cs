@@ -72,7 +72,7 @@ namespace DataDynamics.ActiveReports.Toolbar
 
     public class Toolbar
     {
-        internal readonly ToolStrip Strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden };
+        internal readonly ToolStrip Strip = new ToolStrip { GripStyle = ToolStripGripStyle.Hidden, LayoutStyle = ToolStripLayoutStyle.Flow };
 
         internal Toolbar()
         {
