@@ -125,22 +125,21 @@ Public Class MyDatePicker
 
     End Sub
     ''' <summary>
-    ''' Matches the literal captions "公历" and "农历", not the configurable ones, so any other label
-    ''' text falls through to True with no check.
+    ''' Matches the configured captions (SolarCalendar_Caption, LunarCalendar_Caption).
     ''' </summary>
     Private Function IsTrueDate(ByVal StrDate As String, ByVal StrDateType As String) As Boolean  '判断输入的St为某类型日期是否为真实的日期
         Dim YearOfChinese, MonthOfChinese, DayOfChinese, MaxDay As Integer
         Dim Cal As New Globalization.ChineseLunisolarCalendar
         Try
             Select Case StrDateType
-                Case "公历"
+                Case StrSolarCalendar_Caption
                     If IsDate(StrDate) Then
                         Return True
                     Else
                         ErrorProvider.SetError(ButtonEdit, "不存在的日期：""公历" & StrDate & """！")
                         Return False
                     End If
-                Case "农历"
+                Case StrLunarCalendar_Caption
                     ' Field positions follow the yyyy-MM-dd mask: year in chars 1-4, month in 6-7,
                     ' day in 9-10. Val of an unfilled "__" gives 0.
                     YearOfChinese = Val(Mid(StrDate, 1, 4))

@@ -37,4 +37,31 @@ Public Class MyDatePickerTests
         Assert.False(picker.Text_IsRight)
         picker.FindForm().Close()
     End Sub
+
+    <Fact>
+    Public Sub SwitchingDateTypeReadsTheShownDateInTheOtherCalendar()
+        Dim other As Button = Nothing
+        Dim picker = ShowPicker(other)
+        picker.Text_DateType = Global.MyDatePicker.CalendarType.SolarCalendar
+        EnterDate(picker, other, "2023-02-30")
+        Assert.False(picker.Text_IsRight)
+
+        ' 农历2023年二月有30天
+        picker.Text_DateType = Global.MyDatePicker.CalendarType.LunarCalendar
+        EnterDate(picker, other, picker.Text_Date)
+        Assert.True(picker.Text_IsRight)
+        picker.FindForm().Close()
+    End Sub
+
+    <Fact>
+    Public Sub CustomCaptionsStillCheckTheDate()
+        Dim other As Button = Nothing
+        Dim picker = ShowPicker(other)
+        picker.SolarCalendar_Caption = "阳历"
+        picker.LunarCalendar_Caption = "阴历"
+        picker.Text_DateType = Global.MyDatePicker.CalendarType.SolarCalendar
+        EnterDate(picker, other, "2023-02-30")
+        Assert.False(picker.Text_IsRight)
+        picker.FindForm().Close()
+    End Sub
 End Class
