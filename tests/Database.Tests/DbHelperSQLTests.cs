@@ -37,5 +37,38 @@ namespace Database.Tests
             Assert.Equal("钢管 Φ20", (string)row["Name"]);
             Assert.Equal(1, (int)row["ID"]);
         }
+
+        private static DbHelperSQL.SQLTranText Insert(int id)
+        {
+            return new DbHelperSQL.SQLTranText("insert into TypeRow(ID,Name) values (@ID,@Name)",
+                new[] { new SqlParameter("@ID", SqlDbType.Int) { Value = id }, new SqlParameter("@Name", SqlDbType.VarChar, 50) { Value = "行" + id } });
+        }
+
+        private static bool RowExists(int id)
+        {
+            return DbHelperSQL.Exists("select count(1) from TypeRow where ID=@ID", new SqlParameter("@ID", SqlDbType.Int) { Value = id });
+        }
+
+        [Fact]
+        public void ExecuteSqlTranCommitsAllStatements()
+        {
+            Assert.True(DbHelperSQL.ExecuteSqlTran(new List<DbHelperSQL.SQLTranText> { Insert(20), Insert(21) }));
+
+            Assert.True(RowExists(20));
+            Assert.True(RowExists(21));
+            Assert.False(RowExists(22));
+        }
+
+        [Fact]
+        public void ExecuteSqlTranRollsBackAllStatementsWhenOneFails()
+        {
+            // the third statement repeats the primary key of the first
+            SqlException e = Assert.Throws<SqlException>(() =>
+                DbHelperSQL.ExecuteSqlTran(new List<DbHelperSQL.SQLTranText> { Insert(10), Insert(11), Insert(10) }));
+
+            Assert.Contains("TypeRow", e.Message);
+            Assert.False(RowExists(10));
+            Assert.False(RowExists(11));
+        }
     }
 }
