@@ -56,26 +56,30 @@ namespace DataDynamics.ActiveReports
             Section header = Find<PageHeader>(), detail = Find<Detail>(), footer = Find<PageFooter>();
             float footerHeight = footer?.Height ?? 0f;
             float bottom = PageHeight - Margin - footerHeight;
-            Doc.Page page = null;
-            float y = 0;
+            Doc.Page page = NewPage(doc, header);
+            float y = HeaderBottom(header);
             foreach (object row in Rows())
             {
-                if (page == null || (detail != null && y + detail.Height > bottom && y > HeaderBottom(header)))
+                if (detail == null) break;
+                if (y + detail.Height > bottom && y > HeaderBottom(header))
                 {
-                    if (page != null) footer?.LayOut(page, bottom, null);
-                    page = new Doc.Page();
-                    doc.Pages.Add(page);
-                    header?.LayOut(page, Margin, null);
+                    footer?.LayOut(page, bottom, null);
+                    page = NewPage(doc, header);
                     y = HeaderBottom(header);
                 }
-                if (detail != null)
-                {
-                    detail.LayOut(page, y, row);
-                    y += detail.Height;
-                }
+                detail.LayOut(page, y, row);
+                y += detail.Height;
             }
             footer?.LayOut(page, bottom, null);
             Document = doc;
+        }
+
+        private static Doc.Page NewPage(Doc.Document doc, Section header)
+        {
+            var page = new Doc.Page();
+            doc.Pages.Add(page);
+            header?.LayOut(page, Margin, null);
+            return page;
         }
 
         private static float HeaderBottom(Section header) => Margin + (header?.Height ?? 0f);
