@@ -1,6 +1,7 @@
 using System;
 using System.IO;
 using MELSALIN.BLL;
+using MELSALIN.DBUtility;
 using Xunit;
 
 namespace MELSALIN.Tests
@@ -74,6 +75,18 @@ namespace MELSALIN.Tests
 
             Assert.Equal("现金", payTypes.GetModel(id).PayTypeName);
             File.Delete(file);
+        }
+
+        [Fact]
+        public void UpdateDBBringsBackWhatAnOlderDatabaseLacks()
+        {
+            DbHelperSQL.ExecuteSql("drop table WareInMan");
+            DbHelperSQL.ExecuteSql("update Parameter set DBVersion=null");
+
+            UpdateDB.Update();
+
+            Assert.Equal(0, new WareInMan().GetAllList().Tables[0].Rows.Count);
+            Assert.Equal(1.00m, new Parameter().GetDBVersion());
         }
     }
 }
