@@ -337,13 +337,12 @@ namespace C1.Win.C1FlexGrid
             if (row < 0 || col < 0 || row >= rows.Count || col >= cols.Count) return;
             ScrollIntoView(row);
             Rectangle rc = CellBounds(row, col);
-            if (rc.IsEmpty) return;
             editRow = row;
             editCol = col;
             editor.Font = Font;
             editor.Text = Convert.ToString(this[row, col]);
             editor.Bounds = new Rectangle(rc.X + 1, rc.Y + 1, rc.Width - 1, rc.Height - 1);
-            editor.Visible = true;
+            editor.Visible = !rc.IsEmpty;
             editor.Focus();
             editor.SelectAll();
         }
