@@ -243,10 +243,10 @@ BEGIN
 	if @IsReCount <> 0
 		Set @sql = 'select count(*) as Total from [' + @tblName + ']' + @where
 	else if @PageIndex <= 1
-		Set @sql = 'select top ' + str(@PageSize) + ' * from [' + @tblName + ']' + @where + @order
+		Set @sql = 'select top ' + cast(@PageSize as varchar(10)) + ' * from [' + @tblName + ']' + @where + @order
 	else
 	BEGIN
-		Set @sql = 'select top ' + str(@PageSize) + ' * from [' + @tblName + '] where [' + @fldName + '] not in (select top ' + str((@PageIndex - 1) * @PageSize) + ' [' + @fldName + '] from [' + @tblName + ']' + @where + @order + ')'
+		Set @sql = 'select top ' + cast(@PageSize as varchar(10)) + ' * from [' + @tblName + '] where [' + @fldName + '] not in (select top ' + cast((@PageIndex - 1) * @PageSize as varchar(10)) + ' [' + @fldName + '] from [' + @tblName + ']' + @where + @order + ')'
 		if @strWhere <> ''
 			Set @sql = @sql + ' and (' + @strWhere + ')'
 		Set @sql = @sql + @order
