@@ -194,24 +194,24 @@ namespace DataDynamics.ActiveReports.Export.Xls
             {
                 w.WriteStartDocument();
                 w.WriteProcessingInstruction("mso-application", "progid=\"Excel.Sheet\"");
-                w.WriteStartElement("Workbook", ns);
+                w.WriteStartElement("", "Workbook", ns);
                 w.WriteAttributeString("xmlns", "ss", null, ns);
                 for (int p = 0; p < document.Pages.Count; p++)
                 {
                     if (p == 0 || MultiSheet)
                     {
                         if (p > 0) { w.WriteEndElement(); w.WriteEndElement(); }
-                        w.WriteStartElement("Worksheet", ns);
+                        w.WriteStartElement("", "Worksheet", ns);
                         w.WriteAttributeString("ss", "Name", ns, "Sheet" + (p + 1));
-                        w.WriteStartElement("Table", ns);
+                        w.WriteStartElement("", "Table", ns);
                     }
                     foreach (var line in document.Pages[p].TextLines())
                     {
-                        w.WriteStartElement("Row", ns);
+                        w.WriteStartElement("", "Row", ns);
                         foreach (var item in line)
                         {
-                            w.WriteStartElement("Cell", ns);
-                            w.WriteStartElement("Data", ns);
+                            w.WriteStartElement("", "Cell", ns);
+                            w.WriteStartElement("", "Data", ns);
                             w.WriteAttributeString("ss", "Type", ns, "String");
                             w.WriteString(item.Text);
                             w.WriteEndElement();
@@ -224,7 +224,7 @@ namespace DataDynamics.ActiveReports.Export.Xls
                 else
                 {
                     // A workbook needs a sheet, even an empty one.
-                    w.WriteStartElement("Worksheet", ns);
+                    w.WriteStartElement("", "Worksheet", ns);
                     w.WriteAttributeString("ss", "Name", ns, "Sheet1");
                     w.WriteEndElement();
                 }

@@ -882,23 +882,23 @@ namespace C1.Win.C1FlexGrid
             {
                 w.WriteStartDocument();
                 w.WriteProcessingInstruction("mso-application", "progid=\"Excel.Sheet\"");
-                w.WriteStartElement("Workbook", ns);
+                w.WriteStartElement("", "Workbook", ns);
                 w.WriteAttributeString("xmlns", "ss", null, ns);
-                w.WriteStartElement("Worksheet", ns);
+                w.WriteStartElement("", "Worksheet", ns);
                 w.WriteAttributeString("ss", "Name", ns, sheetName);
-                w.WriteStartElement("Table", ns);
+                w.WriteStartElement("", "Table", ns);
                 for (int r = withFixed ? 0 : FixedRows; r < rows.Count; r++)
                 {
-                    w.WriteStartElement("Row", ns);
+                    w.WriteStartElement("", "Row", ns);
                     for (int c = withFixed ? 0 : FixedCols; c < cols.Count; c++)
                     {
                         if (!cols[c].Visible) continue;
                         object v = rows[r][c];
-                        w.WriteStartElement("Cell", ns);
+                        w.WriteStartElement("", "Cell", ns);
                         if (v != null && !(v is string s && s == ""))
                         {
                             bool number = v is int || v is long || v is short || v is double || v is float || v is decimal;
-                            w.WriteStartElement("Data", ns);
+                            w.WriteStartElement("", "Data", ns);
                             w.WriteAttributeString("ss", "Type", ns, number ? "Number" : "String");
                             w.WriteString(number ? Convert.ToString(v, CultureInfo.InvariantCulture) : v.ToString());
                             w.WriteEndElement();
