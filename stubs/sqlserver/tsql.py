@@ -224,8 +224,30 @@ def _objname(name):
     return parts[-1]
 
 
-def register_builtins(conn):
-    f = conn.create_function
+def _readfile(path):
+    try:
+        with open(path, 'rb') as fh:
+            return fh.read()
+    except IOError as e:
+        raise TSqlError('Cannot bulk load. The file "%s" does not exist or you don\'t have file access rights. (%s)' % (path, e), 4860)
+
+
+_last_error = threading.local()
+
+
+def guard(fn):
+    """SQLite reports only 'user-defined function raised exception': keep the exception for the caller."""
+    def call(*args):
+        try:
+            return fn(*args)
+        except Exception as e:
+            _last_error.e = e
+            raise
+    return call
+
+
+def register_builtins(conn, server):
+    f = lambda name, n, fn, **kw: conn.create_function(name, n, guard(fn), **kw)
     f('tsql_add', 2, _tsql_add, deterministic=True)
     f('tsql_convert', 2, _tsql_convert)
     f('tsql_convert', 3, _tsql_convert)
@@ -241,6 +263,8 @@ def register_builtins(conn):
     f('charindex', 2, _charindex)
     f('charindex', 3, _charindex)
     f('tsql_objname', 1, _objname, deterministic=True)
+    f('tsql_readfile', 1, lambda n: _readfile(server.file_path(n)))
+    f('datalength', 1, lambda v: None if v is None else len(v.encode('gbk', 'replace')) if isinstance(v, str) else len(v) if isinstance(v, bytes) else 8)
     f('tsql_objid', 1, lambda n: None if n is None else (hash_name(n)), deterministic=True)
     f('floor', 1, lambda x: None if x is None else int(__import__('math').floor(float(x))))
     f('ceiling', 1, lambda x: None if x is None else int(__import__('math').ceil(float(x))))
@@ -428,6 +452,8 @@ class Translator(object):
                     k = max(x for x in range(len(inner)) if is_word(inner[x], 'AS'))
                     out.append(Tok('raw', "tsql_convert('%s', %s)" % (render(inner[k + 1:]).replace("'", "''"),
                                                                      render(self.expr_toks(inner[:k])))))
+                elif u == 'OPENROWSET' and is_word(args[0][0], 'BULK') and is_word(args[-1][0], 'SINGLE_BLOB'):
+                    out.append(Tok('raw', '(SELECT tsql_readfile(%s) AS BulkColumn)' % render(self.expr_toks(args[0][1:]))))
                 elif u == 'OBJECT_ID':
                     out.append(Tok('raw', '(SELECT id FROM sysobjects WHERE name = tsql_objname(%s))' % render(self.expr_toks(args[0]))))
                 elif u == 'OBJECTPROPERTY':
@@ -701,6 +727,10 @@ class Server(object):
         self.lock = threading.Lock()
         self.module_cache = {}
 
+    def file_path(self, name):
+        """A file named by the SQL (backups, bulk reads): relative names lie in the data folder."""
+        return os.path.join(self.data_dir, str(name))
+
     def db_path(self, name):
         return os.path.join(self.data_dir, name.lower() + '.db')
 
@@ -736,6 +766,7 @@ class Session(object):
         self.rowcount_limit = 0
         self.udf_error = None
         self.db_changed = False
+        self.login_db = dbname
         self.use(dbname)
 
     # -- database and connection
@@ -750,7 +781,7 @@ class Session(object):
         self.conn = sqlite3.connect(db.path, detect_types=sqlite3.PARSE_DECLTYPES, isolation_level=None,
                                     timeout=30, check_same_thread=False)
         self.conn.execute('PRAGMA case_sensitive_like=OFF')
-        register_builtins(self.conn)
+        register_builtins(self.conn, self.server)
         self.conn.execute("CREATE TEMP VIEW sysobjects AS SELECT tsql_objid(name) AS id, name COLLATE NOCASE AS name, "
                           "CASE type WHEN 'table' THEN 'U' ELSE 'V' END AS xtype, "
                           "CASE type WHEN 'table' THEN 'U' ELSE 'V' END AS type, 0 AS uid, 0 AS parent_obj "
@@ -775,6 +806,8 @@ class Session(object):
     def reset(self):
         if self.trancount:
             self.rollback()
+        if self.db.name.lower() != self.login_db.lower():
+            self.use(self.login_db)
         self.nocount = False
         self.rowcount_limit = 0
 
@@ -823,13 +856,7 @@ class Session(object):
     def register_function(self, m):
         session = self
 
-        def call(*args):
-            try:
-                return session.run_function(m, args)
-            except Exception as e:
-                session.udf_error = e
-                raise
-        self.conn.create_function(m.name, len(m.params), call)
+        self.conn.create_function(m.name, len(m.params), guard(lambda *args: session.run_function(m, args)))
 
     def run_function(self, m, args):
         frame = Frame()
@@ -915,10 +942,12 @@ class Session(object):
         try:
             return self.conn.execute(sql, self.params(frame))
         except sqlite3.Error as e:
-            if self.udf_error is not None:
-                err, self.udf_error = self.udf_error, None
-                if isinstance(err, TSqlError):
-                    raise err
+            err = getattr(_last_error, 'e', None)
+            _last_error.e = None
+            if isinstance(err, TSqlError):
+                raise err
+            if err is not None:
+                e = '%s: %s' % (type(err).__name__, err)
             raise TSqlError('%s [statement: %s]' % (sqlite_message(e), sql), 207 if 'no such column' in str(e) else
                             208 if 'no such table' in str(e) else 2627 if 'UNIQUE' in str(e) else
                             515 if 'NOT NULL' in str(e) else 50000)
@@ -1090,7 +1119,14 @@ class Session(object):
         if name.lower() == 'sp_executesql':
             sql = args[0][1]
             decls = args[1][1] if len(args) > 1 else ''
-            self.sp_executesql(sql, decls, [(a[0], a[1], a[2] is not None) for a in args[2:]], out)
+            outputs = self.sp_executesql(sql, decls, [(a[0], a[1], a[2] is not None) for a in args[2:]], out)
+            params = parse_params(tokenize(decls or ''))
+            for k, (aname, value, target) in enumerate(args[2:]):
+                if target is not None:
+                    self.assign(frame, target, outputs.get(aname.lstrip('@').lower() if aname else params[k][0]))
+            return
+        if name.lower().startswith('sp_oa'):
+            self.ole_automation(name.lower(), args, frame)
             return
         status, outputs = self.call_procedure(name, [(a, v, o is not None) for a, v, o in args], out)
         m = self.find_module(name)
@@ -1233,13 +1269,45 @@ class Session(object):
         self.db.generation += 1
         self.load_functions()
 
+    # -- sp_OA* procedures: only the ADODB.Stream object that writes bytes to a file
+    def ole_automation(self, name, args, frame):
+        objects = self.__dict__.setdefault('ole_objects', {})
+        values = [a[1] for a in args]
+        if name == 'sp_oacreate':
+            if str(values[0]).lower() != 'adodb.stream':
+                raise TSqlError('sp_OACreate of %s is not supported by the stand-in' % values[0])
+            handle = len(objects) + 1
+            objects[handle] = {'type': 2, 'data': None}
+            self.assign(frame, args[1][2], handle)
+            return
+        obj = objects.get(values[0])
+        if obj is None:
+            raise TSqlError('%s: invalid object handle %r' % (name, values[0]), 50000)
+        if name == 'sp_oasetproperty':
+            obj[str(values[1]).lower()] = values[2]
+        elif name == 'sp_oadestroy':
+            del objects[values[0]]
+        elif name == 'sp_oamethod':
+            method = str(values[1]).lower()
+            if method == 'open':
+                obj['data'] = b''
+            elif method == 'write':
+                obj['data'] += bytes(values[3] or b'')
+            elif method == 'savetofile':
+                with open(self.server.file_path(values[3]), 'wb') as f:
+                    f.write(obj['data'])
+            elif method != 'close':
+                raise TSqlError('ADODB.Stream method %s is not supported by the stand-in' % values[1])
+        else:
+            raise TSqlError('%s is not supported by the stand-in' % name)
+
     # -- backup / restore
     def backup_restore(self, kind, toks, frame):
         name = toks[2].text if is_word(toks[1], 'DATABASE') else None
         disk = [i for i, t in enumerate(toks) if is_word(t, 'DISK')]
         if name is None or not disk:
             raise TSqlError('This %s is not supported by the stand-in: %s' % (kind, render(toks)))
-        path = self.eval(toks[disk[0] + 2:disk[0] + 3], frame)
+        path = self.server.file_path(self.eval(toks[disk[0] + 2:disk[0] + 3], frame))
         db = self.server.database(name)
         if kind == 'BACKUP':
             src = sqlite3.connect(db.path)
@@ -1341,7 +1409,7 @@ class Session(object):
             j = match_paren(item, 1)
             args = split_commas(item[2:j])
             u = t.up
-            if u in ('COUNT', 'LEN', 'DATEDIFF', 'DATEPART', 'CHARINDEX', 'YEAR', 'MONTH', 'DAY'):
+            if u in ('COUNT', 'LEN', 'DATEDIFF', 'DATEPART', 'CHARINDEX', 'YEAR', 'MONTH', 'DAY', 'DATALENGTH'):
                 return 'int'
             if u in ('GETDATE', 'DATEADD'):
                 return 'datetime'
