@@ -73,6 +73,30 @@ namespace Stock.Tests
         }
 
         [Fact]
+        public void StockTakeOpenedForEditRecountsFromTheBookQuantity()
+        {
+            Seed.StockIn("复盘卡尺", "", 10, 1, DateTime.Today);
+            string orderID;
+            using (FrmStockWareCheck frm = new FrmStockWareCheck())
+            {
+                frm.Show();
+                frm.FlexGridDetail.AddItem("\tW06\t复盘卡尺\t个\t\t\t10\t6");
+                Assert.True(frm.SaveOrder());
+                orderID = frm.strOrderID;
+            }
+            // 从盘点单管理打开修改:明细从数据库载入,实盘数量改为 7
+            using (FrmStockWareCheck frm = new FrmStockWareCheck { IsAdding = false, strOrderID = orderID })
+            {
+                frm.Show();
+                Assert.Equal(2, frm.FlexGridDetail.Rows.Count);
+                Assert.Equal("10", frm.FlexGridDetail[1, 6]);
+                frm.FlexGridDetail[1, 7] = "7";
+                Assert.True(frm.SaveOrder());
+            }
+            Assert.Equal(7m, Seed.OnHand("复盘卡尺"));
+        }
+
+        [Fact]
         public void BrowseFindsByNameAndSpecWithCurrentPrice()
         {
             Seed.StockIn("浏览锉刀", "200mm", 2, 3, DateTime.Today);
