@@ -36,7 +36,8 @@ namespace DevExpress.XtraEditors
             base.OnPaint(e);
             var bar = new Rectangle(0, 0, ClientSize.Width, CaptionHeight);
             e.Graphics.FillRectangle(SystemBrushes.ControlDark, bar);
-            TextRenderer.DrawText(e.Graphics, Text, Font, new Rectangle(4, 0, bar.Width - 4, bar.Height), SystemColors.ControlLightLight, TextFormatFlags.VerticalCenter | TextFormatFlags.Left);
+            using (var format = new StringFormat { LineAlignment = StringAlignment.Center })
+                e.Graphics.DrawString(Text, Font, SystemBrushes.ControlLightLight, new Rectangle(4, 0, bar.Width - 4, bar.Height), format);
         }
 
         public void BeginInit() { }
@@ -106,7 +107,8 @@ namespace DevExpress.XtraEditors
             if (!showCaption) return;
             var bar = new Rectangle(0, 0, ClientSize.Width, CaptionHeight);
             e.Graphics.FillRectangle(SystemBrushes.ControlDark, bar);
-            TextRenderer.DrawText(e.Graphics, Text, Font, new Rectangle(4, 0, bar.Width - 4, bar.Height), SystemColors.ControlLightLight, TextFormatFlags.VerticalCenter | TextFormatFlags.Left);
+            using (var format = new StringFormat { LineAlignment = StringAlignment.Center })
+                e.Graphics.DrawString(Text, Font, SystemBrushes.ControlLightLight, new Rectangle(4, 0, bar.Width - 4, bar.Height), format);
         }
     }
 }

@@ -97,9 +97,9 @@ namespace DevExpress.XtraEditors
             {
                 if (!b.Visible) continue;
                 var text = b.DropsDown ? "▼" : b.Kind == ButtonPredefines.Ellipsis ? "..." : b.Caption;
-                var btn = new Button { Text = text, Enabled = b.Enabled, TabStop = false, Dock = DockStyle.Left, Tag = b, Font = Font, Margin = Padding.Empty };
+                var btn = new ButtonPart { Text = text, Enabled = b.Enabled, Dock = DockStyle.Left, Tag = b };
                 btn.Width = b.Width > 0 ? b.Width : Math.Max(18, TextRenderer.MeasureText(text, Font).Width + 6);
-                btn.Click += (s, e) => PressButton((EditorButton)((Button)s).Tag);
+                btn.Click += (s, e) => PressButton((EditorButton)((Control)s).Tag);
                 buttons.Controls.Add(btn);
                 width += btn.Width;
             }
@@ -130,6 +130,24 @@ namespace DevExpress.XtraEditors
         internal void CloseDropDown() => dropDown?.Close();
 
         protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); box.Focus(); }
+
+        /// <summary>An editor button, drawn here because Mono leaves the text off buttons this small.</summary>
+        sealed class ButtonPart : Control
+        {
+            bool pressed;
+            public ButtonPart() { SetStyle(ControlStyles.Selectable, false); ResizeRedraw = true; }
+            protected override void OnMouseDown(MouseEventArgs e) { base.OnMouseDown(e); pressed = true; Invalidate(); }
+            protected override void OnMouseUp(MouseEventArgs e) { base.OnMouseUp(e); pressed = false; Invalidate(); }
+            protected override void OnPaint(PaintEventArgs e)
+            {
+                ControlPaint.DrawButton(e.Graphics, ClientRectangle, !Enabled ? ButtonState.Inactive : pressed ? ButtonState.Pushed : ButtonState.Normal);
+                var image = ((EditorButton)Tag).Image;
+                if (image != null && image.Width > 1) e.Graphics.DrawImage(image, 2, (Height - image.Height) / 2);
+                using (var format = new StringFormat { Alignment = StringAlignment.Center, LineAlignment = StringAlignment.Center })
+                using (var brush = new SolidBrush(Enabled ? ForeColor : SystemColors.GrayText))
+                    e.Graphics.DrawString(Text, Font, brush, ClientRectangle, format);
+            }
+        }
     }
 
     public class ButtonEdit : EditorBase

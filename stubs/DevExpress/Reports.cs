@@ -388,20 +388,27 @@ namespace DevExpress.XtraReports.UI
         }
     }
 
-    /// <summary>The preview window: the pages in a PrintPreviewControl, paging and printing through a PrintDocument.</summary>
+    /// <summary>The preview window: one page at a time drawn on a bitmap (Mono's PrintPreviewControl needs an installed printer), printing through a PrintDocument.</summary>
     class PreviewForm : Form
     {
-        readonly PrintPreviewControl view = new PrintPreviewControl { Dock = DockStyle.Fill, Zoom = 1.0, UseAntiAlias = true };
+        readonly IList<ReportPage> pages;
+        readonly int width, height;
+        readonly PictureBox pageBox = new PictureBox { SizeMode = PictureBoxSizeMode.AutoSize, Location = new Point(20, 20) };
+        readonly ToolStripLabel pageLabel = new ToolStripLabel();
         readonly PrintDocument document = new PrintDocument();
+        int current;
 
         internal PreviewForm(IList<ReportPage> pages, float width, float height)
         {
+            this.pages = pages;
+            this.width = (int)Math.Round(width);
+            this.height = (int)Math.Round(height);
             var texts = PreviewLocalizer.Active;
             string T(int id) => texts.GetLocalizedString((PreviewStringId)id);
             Text = T(5);
-            Size = new Size(900, 700);
+            Size = new Size(Math.Min(this.width + 80, 1100), Math.Min(this.height + 120, 800));
             int next = 0;
-            document.DefaultPageSettings.PaperSize = new PaperSize("Custom", (int)Math.Round(width), (int)Math.Round(height));
+            document.DefaultPageSettings.PaperSize = new PaperSize("Custom", this.width, this.height);
             document.DefaultPageSettings.Margins = new Margins(0, 0, 0, 0);
             document.BeginPrint += (s, e) => next = 0;
             document.PrintPage += (s, e) =>
@@ -410,20 +417,39 @@ namespace DevExpress.XtraReports.UI
                 next++;
                 e.HasMorePages = next < pages.Count;
             };
-            view.Document = document;
             var bar = new ToolStrip();
             bar.Items.Add(T(11), null, (s, e) =>
             {
                 using (var dialog = new PrintDialog { Document = document, UseEXDialog = true })
                     if (dialog.ShowDialog(this) == DialogResult.OK) document.Print();
             });
-            bar.Items.Add(T(25), null, (s, e) => view.StartPage = 0);
-            bar.Items.Add(T(27), null, (s, e) => view.StartPage = Math.Max(0, view.StartPage - 1));
-            bar.Items.Add(T(29), null, (s, e) => view.StartPage = Math.Min(pages.Count - 1, view.StartPage + 1));
-            bar.Items.Add(T(31), null, (s, e) => view.StartPage = pages.Count - 1);
+            bar.Items.Add(T(25), null, (s, e) => ShowPage(0));
+            bar.Items.Add(T(27), null, (s, e) => ShowPage(current - 1));
+            bar.Items.Add(pageLabel);
+            bar.Items.Add(T(29), null, (s, e) => ShowPage(current + 1));
+            bar.Items.Add(T(31), null, (s, e) => ShowPage(pages.Count - 1));
             bar.Items.Add(T(37), null, (s, e) => Close());
+            var view = new Panel { Dock = DockStyle.Fill, AutoScroll = true, BackColor = SystemColors.AppWorkspace };
+            view.Controls.Add(pageBox);
             Controls.Add(view);
             Controls.Add(bar);
+            ShowPage(0);
+        }
+
+        void ShowPage(int index)
+        {
+            if (pages.Count == 0) return;
+            current = Math.Max(0, Math.Min(pages.Count - 1, index));
+            var bmp = new Bitmap(width, height);
+            bmp.SetResolution(100, 100);
+            using (var g = Graphics.FromImage(bmp))
+            {
+                g.Clear(Color.White);
+                XtraReport.Draw(g, pages[current]);
+            }
+            pageBox.Image?.Dispose();
+            pageBox.Image = bmp;
+            pageLabel.Text = (current + 1) + " / " + pages.Count;
         }
     }
 }
