@@ -24,6 +24,13 @@ from tsql import TSqlError  # noqa: E402
 COLLATION = struct.pack('<IB', 0x0804 | (0xD << 20), 0)
 VARCHAR_CODEC = 'gbk'
 PACKET = 4096
+LOG = os.environ.get('SQLSTANDIN_LOG')  # a file that gets every batch, RPC and error when set
+
+
+def log(text):
+    if LOG:
+        with open(LOG, 'a', encoding='utf-8') as f:
+            f.write(text.rstrip() + '\n')
 
 
 def b_varchar(s):
@@ -417,6 +424,7 @@ class Connection(threading.Thread):
                     r.p = total
             if typ == 0x01:
                 text = r.d[r.p:].decode('utf-16-le')
+                log('batch: ' + text)
                 self.session.run_batch(text, out)
             elif typ == 0x03:
                 self.rpc(r, out)
@@ -427,6 +435,7 @@ class Connection(threading.Thread):
         except TSqlError as e:
             out.error(e)
             sys.stderr.write('error: %s\n' % e)
+            log('ERROR: %s' % e)
         except Exception as e:  # a fault of the stand-in itself reaches the client as an error too
             out.error(TSqlError('stand-in failure: %s: %s' % (type(e).__name__, e)))
             import traceback
@@ -473,6 +482,7 @@ class Connection(threading.Thread):
                 params.append((pname, value, bool(flags & 1), info))
             if r.more():
                 r.u8()
+            log('rpc %s: %r' % (name, [(p[0], p[1] if not isinstance(p[1], bytes) else '<%d bytes>' % len(p[1])) for p in params]))
             self.call(name, params, out)
 
     def call(self, name, params, out):

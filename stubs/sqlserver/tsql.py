@@ -136,12 +136,11 @@ def _tsql_add(a, b):
     if isinstance(a, bytes) or isinstance(b, bytes):
         return bytes(a) + bytes(b)
     try:
-        a = float(a) if isinstance(a, str) else a
-        b = float(b) if isinstance(b, str) else b
+        a = (int(a) if re.match(r'^\s*[-+]?\d+\s*$', a) else float(a)) if isinstance(a, str) else a
+        b = (int(b) if re.match(r'^\s*[-+]?\d+\s*$', b) else float(b)) if isinstance(b, str) else b
     except ValueError:
-        raise TSqlError('Conversion failed when converting the varchar value to a number: %r + %r' % (a, b), 245)
-    r = a + b
-    return int(r) if isinstance(r, float) and r.is_integer() and not (isinstance(a, float) or isinstance(b, float)) else r
+        raise TSqlError("Conversion failed when converting the varchar value to data type int: %r + %r" % (a, b), 245)
+    return a + b
 
 
 def _tsql_convert(typ, value, style=None):
@@ -763,8 +762,8 @@ class Session(object):
         self.db = None
         self.trancount = 0
         self.nocount = False
+        self.fmtonly = False
         self.rowcount_limit = 0
-        self.udf_error = None
         self.db_changed = False
         self.login_db = dbname
         self.use(dbname)
@@ -809,6 +808,7 @@ class Session(object):
         if self.db.name.lower() != self.login_db.lower():
             self.use(self.login_db)
         self.nocount = False
+        self.fmtonly = False
         self.rowcount_limit = 0
 
     # -- transactions
@@ -996,6 +996,8 @@ class Session(object):
             opt = toks[1].up if len(toks) > 1 else ''
             if opt == 'NOCOUNT':
                 self.nocount = toks[2].up == 'ON'
+            elif opt == 'FMTONLY':
+                self.fmtonly = toks[2].up == 'ON'
             elif opt == 'ROWCOUNT':
                 self.rowcount_limit = int(self.eval(toks[2:], frame) or 0)
             elif opt not in ('ANSI_NULLS', 'QUOTED_IDENTIFIER', 'ANSI_PADDING', 'ANSI_WARNINGS', 'XACT_ABORT',
@@ -1076,9 +1078,11 @@ class Session(object):
         if kind == 'INSERT' and any(is_word(t, 'EXEC', 'EXECUTE') for t in toks):
             raise TSqlError('INSERT ... EXEC is not supported by the stand-in: ' + text())
         sql = render(self.translator.expr_toks(toks))
+        if self.fmtonly and kind != 'SELECT':
+            return
         cur = self.execute(sql, frame)
         if cur.description is not None:
-            rows = cur.fetchall()
+            rows = cur.fetchall() if not self.fmtonly else []
             if self.rowcount_limit:
                 rows = rows[:self.rowcount_limit]
             frame.rowcount = len(rows)
@@ -1209,6 +1213,9 @@ class Session(object):
                 if is_word(toks[i + 1], 'FILLFACTOR'):
                     i += 4
                     continue
+            if t.text == '(' and i + 2 < len(toks) and is_word(toks[i + 1], 'MAX') and toks[i + 2].text == ')':
+                i += 3
+                continue
             if t.kind == 'ident' and t.text.lower() in TYPE_NAMES and out and out[-1].kind in ('ident', 'word'):
                 t = Tok('word', t.text)
             out.append(t)
