@@ -132,7 +132,7 @@ namespace DevExpress.XtraEditors
         protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); box.Focus(); }
 
         /// <summary>An editor button, drawn here because Mono leaves the text off buttons this small.</summary>
-        sealed class ButtonPart : Control
+        internal sealed class ButtonPart : Control
         {
             bool pressed;
             public ButtonPart() { SetStyle(ControlStyles.Selectable, false); ResizeRedraw = true; }
@@ -141,7 +141,7 @@ namespace DevExpress.XtraEditors
             protected override void OnPaint(PaintEventArgs e)
             {
                 ControlPaint.DrawButton(e.Graphics, ClientRectangle, !Enabled ? ButtonState.Inactive : pressed ? ButtonState.Pushed : ButtonState.Normal);
-                var image = ((EditorButton)Tag).Image;
+                var image = (Tag as EditorButton)?.Image;
                 if (image != null && image.Width > 1) e.Graphics.DrawImage(image, 2, (Height - image.Height) / 2);
                 using (var format = new StringFormat { Alignment = StringAlignment.Center, LineAlignment = StringAlignment.Center })
                 using (var brush = new SolidBrush(Enabled ? ForeColor : SystemColors.GrayText))
@@ -295,11 +295,11 @@ namespace DevExpress.XtraEditors
         }
     }
 
-    /// <summary>A date editor whose drop-down is a month calendar; DateTime is EditValue as a date.</summary>
+    /// <summary>A date editor whose drop-down is a month of days; DateTime is EditValue as a date.</summary>
     public class DateEdit : EditorBase
     {
         Panel popup;
-        MonthCalendar calendar;
+        CalendarPart calendar;
         public DateEdit() : base(new RepositoryItemDateEdit()) { }
         public RepositoryItemDateEdit Properties => (RepositoryItemDateEdit)Item;
 
@@ -330,21 +330,74 @@ namespace DevExpress.XtraEditors
         {
             if (popup == null)
             {
-                calendar = new MonthCalendar { MaxSelectionCount = 1, Location = new Point(0, 0) };
-                calendar.DateSelected += (s, e) => { DateTime = e.Start; CloseDropDown(); };
-                var today = new Button { Top = calendar.Height + 2, Left = 4, Width = 70 };
-                var clear = new Button { Top = calendar.Height + 2, Left = 80, Width = 70 };
+                calendar = new CalendarPart();
+                calendar.DatePicked += (s, e) => { DateTime = calendar.Picked; CloseDropDown(); };
+                var today = new ButtonPart { Top = calendar.Height + 2, Left = 4, Width = 70, Height = 23 };
+                var clear = new ButtonPart { Top = calendar.Height + 2, Left = 80, Width = 70, Height = 23 };
                 today.Click += (s, e) => { DateTime = DateTime.Today; CloseDropDown(); };
                 clear.Click += (s, e) => { EditValue = null; CloseDropDown(); };
-                popup = new Panel { Size = new Size(calendar.Width, calendar.Height + today.Height + 4) };
+                popup = new Panel { Size = new Size(calendar.Width, calendar.Height + today.Height + 4), BackColor = SystemColors.Window };
                 popup.Controls.AddRange(new Control[] { calendar, today, clear });
                 popup.Tag = new[] { today, clear };
             }
-            var buttons = (Button[])popup.Tag;
+            var buttons = (ButtonPart[])popup.Tag;
             buttons[0].Text = Localizer.Active.GetLocalizedString(StringId.DateEditToday);
             buttons[1].Text = Localizer.Active.GetLocalizedString(StringId.DateEditClear);
-            if (EditValue is DateTime d) calendar.SetDate(d);
+            calendar.Show(EditValue is DateTime d ? d : DateTime.Today);
             ShowDropDown(popup);
+        }
+
+        /// <summary>A month of days to pick from (Mono's MonthCalendar draws no days here), with arrows to the previous and next month.</summary>
+        sealed class CalendarPart : Control
+        {
+            const int CellW = 26, CellH = 20, Head = 22;
+            DateTime month, selected;
+            internal DateTime Picked;
+            internal event EventHandler DatePicked;
+
+            public CalendarPart() { Size = new Size(CellW * 7, Head + CellH * 7); DoubleBuffered = true; BackColor = SystemColors.Window; }
+
+            internal void Show(DateTime date) { selected = date.Date; month = new DateTime(date.Year, date.Month, 1); Invalidate(); }
+
+            DateTime FirstCell => month.AddDays(-(int)month.DayOfWeek);
+
+            protected override void OnPaint(PaintEventArgs e)
+            {
+                var g = e.Graphics;
+                using (var format = new StringFormat { Alignment = StringAlignment.Center, LineAlignment = StringAlignment.Center })
+                {
+                    g.FillRectangle(SystemBrushes.ActiveCaption, 0, 0, Width, Head);
+                    g.DrawString("◀", Font, SystemBrushes.ActiveCaptionText, new Rectangle(0, 0, Head, Head), format);
+                    g.DrawString("▶", Font, SystemBrushes.ActiveCaptionText, new Rectangle(Width - Head, 0, Head, Head), format);
+                    g.DrawString(month.ToString("yyyy-MM"), Font, SystemBrushes.ActiveCaptionText, new Rectangle(0, 0, Width, Head), format);
+                    var names = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortestDayNames;
+                    for (int c = 0; c < 7; c++) g.DrawString(names[c], Font, SystemBrushes.GrayText, new Rectangle(c * CellW, Head, CellW, CellH), format);
+                    for (int i = 0; i < 42; i++)
+                    {
+                        var day = FirstCell.AddDays(i);
+                        var r = new Rectangle(i % 7 * CellW, Head + CellH * (1 + i / 7), CellW, CellH);
+                        if (day == selected) g.FillRectangle(SystemBrushes.Highlight, r);
+                        var brush = day == selected ? SystemBrushes.HighlightText : day.Month == month.Month ? SystemBrushes.WindowText : SystemBrushes.GrayText;
+                        g.DrawString(day.Day.ToString(), Font, brush, r, format);
+                    }
+                }
+            }
+
+            protected override void OnMouseClick(MouseEventArgs e)
+            {
+                base.OnMouseClick(e);
+                if (e.Y < Head)
+                {
+                    if (e.X < Head) month = month.AddMonths(-1);
+                    else if (e.X > Width - Head) month = month.AddMonths(1);
+                    Invalidate();
+                }
+                else if (e.Y >= Head + CellH)
+                {
+                    Picked = FirstCell.AddDays((e.Y - Head - CellH) / CellH * 7 + Math.Min(6, e.X / CellW));
+                    DatePicked?.Invoke(this, EventArgs.Empty);
+                }
+            }
         }
     }
 
