@@ -245,7 +245,14 @@ def guard(fn):
     return call
 
 
+def chinese_ci(a, b):
+    """Chinese_PRC_CI_AS: case-insensitive, ordered as GBK orders (pinyin for the common characters)."""
+    a, b = a.lower().rstrip(' ').encode('gbk', 'replace'), b.lower().rstrip(' ').encode('gbk', 'replace')
+    return (a > b) - (a < b)
+
+
 def register_builtins(conn, server):
+    conn.create_collation('CHINESE_CI', chinese_ci)
     f = lambda name, n, fn, **kw: conn.create_function(name, n, guard(fn), **kw)
     f('tsql_add', 2, _tsql_add, deterministic=True)
     f('tsql_convert', 2, _tsql_convert)
@@ -404,7 +411,7 @@ class Translator(object):
                     continue
             if t.kind == 'word' and t.up == 'COLLATE' and nxt is not None:
                 i += 2
-                out.append(Tok('raw', 'COLLATE NOCASE'))
+                out.append(Tok('raw', 'COLLATE CHINESE_CI'))
                 continue
             out.append(t)
             i += 1
@@ -1248,9 +1255,9 @@ class Session(object):
                 keep.append(col)
             cols = keep
         for col in cols:
-            if len(col) > 1 and base_type(col[1].text) in STR_TYPES and not any(is_word(x, 'COLLATE') or x.text == 'COLLATE NOCASE' for x in col):
+            if len(col) > 1 and base_type(col[1].text) in STR_TYPES and not any(is_word(x, 'COLLATE') or x.text == 'COLLATE CHINESE_CI' for x in col):
                 p = 2 if len(col) == 2 or col[2].text != '(' else match_paren(col, 2) + 1
-                col[p:p] = [Tok('raw', 'COLLATE NOCASE')]
+                col[p:p] = [Tok('raw', 'COLLATE CHINESE_CI')]
         body = []
         for x, col in enumerate(cols):
             body += ([Tok('op', ',')] if x else []) + col
