@@ -59,6 +59,13 @@ namespace MELSALIN.BLL
 			dal.Update(model);
 		}
 		/// <summary>
+		/// 删除一条数据
+		/// </summary>
+		public void Delete(string ProvideID)
+		{
+			dal.Delete(ProvideID);
+		}
+		/// <summary>
 		/// 得到一个对象实体
 		/// </summary>
         public MELSALIN.Model.Provide GetModel(string ProvideID)

@@ -138,6 +138,20 @@ namespace MELSALIN.DAL
 		}
 
 		/// <summary>
+		/// 删除一条数据
+		/// </summary>
+		public void Delete(string ProvideID)
+		{
+			StringBuilder strSql=new StringBuilder();
+			strSql.Append("delete Provide ");
+			strSql.Append(" where ProvideID=@ProvideID");
+			SqlParameter[] parameters = {
+					new SqlParameter("@ProvideID", SqlDbType.VarChar,17)};
+			parameters[0].Value = ProvideID;
+			DbHelperSQL.ExecuteSql(strSql.ToString(),parameters);
+		}
+
+		/// <summary>
 		/// 得到一个对象实体
 		/// </summary>
 		public MELSALIN.Model.Provide GetModel(string ProvideID)
