@@ -147,6 +147,8 @@ def _tsql_convert(typ, value, style=None):
     t = base_type(typ)
     if value is None:
         return None
+    if t in ('char', 'varchar', 'nchar', 'nvarchar') and '(' not in typ:
+        typ += '(30)'
     if t in STR_TYPES and style is not None and not isinstance(value, (int, float)) and re.match(r'^\d{4}-\d\d-\d\d', str(value)):
         d = parse_datetime(value)
         fmt = {120: '%Y-%m-%d %H:%M:%S', 121: '%Y-%m-%d %H:%M:%S.%f', 23: '%Y-%m-%d', 111: '%Y/%m/%d', 112: '%Y%m%d',
@@ -373,6 +375,9 @@ BOUNDARY_WORDS = {'SELECT', 'FROM', 'WHERE', 'AND', 'OR', 'NOT', 'ON', 'WHEN', '
 BOUNDARY_OPS = {',', '=', '<', '>', '<=', '>=', '<>', '!=', '(', ';'}
 
 
+DATE_LITERAL = re.compile(r'^\s*\d{4}[-/]\d{1,2}[-/]\d{1,2}(\s+\d{1,2}:\d{1,2}(:\d{1,2}(\.\d{1,3})?)?)?\s*$')
+
+
 def match_paren(toks, i):
     """Index of the ')' matching the '(' at toks[i]."""
     depth = 0
@@ -422,9 +427,28 @@ class Translator(object):
         return render(self.expr_toks(self.strip_names(toks)))
 
     def expr_toks(self, toks):
+        toks = self.date_literals(toks)
         toks = self.rewrite_calls(toks)
         toks = self.rewrite_top(toks)
         return self.rewrite_plus(toks)
+
+    def date_literals(self, toks):
+        """'2024-1-5' compared with a datetime column -> '2024-01-05 00:00:00.000' (the form datetimes are kept in)."""
+        if not any(t.kind == 'str' and DATE_LITERAL.match(t.text) for t in toks):
+            return toks
+        types = None
+        out = list(toks)
+        for i, t in enumerate(toks):
+            if t.kind != 'str' or not DATE_LITERAL.match(t.text):
+                continue
+            for op, col in ((i - 1, i - 2), (i + 1, i + 2)):
+                if 0 <= col < len(toks) and toks[op].kind == 'op' and toks[op].text in ('=', '<', '>', '<=', '>=', '<>', '!=') \
+                        and toks[col].kind in ('word', 'ident'):
+                    if types is None:
+                        types = self.db.all_column_types()
+                    if base_type(types.get(toks[col].text.lower(), '')) in DATE_TYPES:
+                        out[i] = Tok('str', format_datetime(parse_datetime(t.text)))
+        return out
 
     def rewrite_calls(self, toks):
         out = []
