@@ -11,18 +11,8 @@ BIN=$ROOT/011_USL/src/bin/Debug
 mkdir -p "$DATA"
 
 PORT=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
-setsid "$ROOT/stubs/sqlserver/dbup.sh" "$PORT" "$DATA" "$ROOT/005_MELSALIN/src/SQL/YSYF.sql" &
-DBPID=$!
-trap 'kill -- -$DBPID 2>/dev/null || true' EXIT INT TERM
-python3 - "$PORT" <<'PY'
-import socket, sys, time
-for _ in range(600):
-    try:
-        socket.create_connection(("127.0.0.1", int(sys.argv[1])), 1).close(); sys.exit(0)
-    except OSError:
-        time.sleep(0.1)
-sys.exit("数据库替身没有启动")
-PY
+"$ROOT/stubs/sqlserver/dbup.sh" "$PORT" "$DATA" "$ROOT/005_MELSALIN/src/SQL/YSYF.sql"
+trap 'kill $(cat "$DATA/server.pid") 2>/dev/null || true' EXIT INT TERM
 
 sed -i "s|key=\"ConnectionString\" value=\"[^\"]*\"|key=\"ConnectionString\" value=\"Data Source=127.0.0.1,$PORT;Initial Catalog=YSYF;User ID=sa;Password=sa\"|" "$BIN/USL.exe.config"
 

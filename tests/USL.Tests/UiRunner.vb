@@ -1,33 +1,50 @@
+Imports System.Collections.Concurrent
 Imports System.Threading
 
 ''' <summary>
-''' 在一个独立的界面线程上运行窗体 (VB 默认实例按线程保存)。运行期间一个定时器回答程序弹出的
+''' 在测试共用的界面线程上运行窗体 (VB 默认实例按线程保存)。运行期间一个定时器回答程序弹出的
 ''' 消息框: 记下它的标题并单击它的第一个按钮 (Mono 的消息框是 Application.OpenForms 里的一个窗体)，
 ''' 程序的行为不变，只是测试不会停在模式对话框上。结束时释放本线程打开的窗体。
 ''' </summary>
 Public Class UiRunner
     Public ReadOnly Captions As New List(Of String)
 
-    Public Sub Run(ByVal body As Action(Of UiRunner))
-        Dim failure As Exception = Nothing
+    '所有测试共用一个界面线程 (Mono 的窗体定时器只在最先使用界面的线程上工作)
+    Private Shared ReadOnly Work As New BlockingCollection(Of Action)
+    Private Shared ReadOnly UiThread As Thread = StartUiThread()
+
+    Private Shared Function StartUiThread() As Thread
         Dim t As New Thread(Sub()
-                                Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
-                                AddHandler answer.Tick, AddressOf AnswerBoxes
-                                answer.Start()
-                                Try
-                                    body(Me)
-                                Catch ex As Exception
-                                    failure = ex
-                                Finally
-                                    answer.Stop()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        f.Dispose()
-                                    Next
-                                End Try
+                                For Each job As Action In Work.GetConsumingEnumerable()
+                                    job()
+                                Next
                             End Sub)
+        t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("界面线程没有结束")
+        Return t
+    End Function
+
+    Public Sub Run(ByVal body As Action(Of UiRunner))
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        Work.Add(Sub()
+                     Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
+                     AddHandler answer.Tick, AddressOf AnswerBoxes
+                     answer.Start()
+                     Try
+                         body(Me)
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         answer.Dispose()
+                         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                             f.Dispose()
+                         Next
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("界面线程没有结束")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
