@@ -979,7 +979,7 @@ class Session(object):
                 raise err
             if err is not None:
                 e = '%s: %s' % (type(err).__name__, err)
-            raise TSqlError('%s [statement: %s]' % (sqlite_message(e), sql), 207 if 'no such column' in str(e) else
+            raise TSqlError('%s [statement: %s]' % (e, sql), 207 if 'no such column' in str(e) else
                             208 if 'no such table' in str(e) else 2627 if 'UNIQUE' in str(e) else
                             515 if 'NOT NULL' in str(e) else 50000)
 
@@ -1208,7 +1208,6 @@ class Session(object):
             if len(toks) > 4 and is_word(toks[3], 'ADD') and not is_word(toks[4], 'CONSTRAINT', 'PRIMARY', 'FOREIGN', 'UNIQUE', 'CHECK', 'DEFAULT'):
                 for col in split_commas(toks[4:]):
                     self.execute('ALTER TABLE %s ADD COLUMN %s' % (render(toks[2:3]), render(self.ddl_toks(col))), frame)
-                self.db.generation += 0
                 out.done(None, 0xC6, inproc)
                 return
             raise TSqlError('This ALTER TABLE is not supported by the stand-in: ' + render(toks))
@@ -1371,7 +1370,7 @@ class Session(object):
     def column_types(self, toks, description, rows):
         names = [d[0] for d in description]
         try:
-            items = select_items(toks)
+            items = select_items(toks, len(names))
         except (TSqlError, IndexError):
             items = None
         if items is not None and len(items) == len(names):
@@ -1417,8 +1416,8 @@ class Session(object):
     def guess_types(self, toks, n):
         result = [None] * n
         try:
-            items = select_items(toks)
-        except TSqlError:
+            items = select_items(toks, n)
+        except (TSqlError, IndexError):
             return result
         if items is None or len(items) != n:
             return result
@@ -1479,11 +1478,7 @@ class Session(object):
         return None
 
 
-def sqlite_message(e):
-    return str(e)
-
-
-def select_items(toks):
+def select_items(toks, ncols=None):
     """The items of the top-level select list of a SELECT statement (None when it has '*')."""
     if not toks or not is_word(toks[0], 'SELECT'):
         return None
@@ -1503,9 +1498,14 @@ def select_items(toks):
             end = k
             break
     items = split_commas(toks[i:end])
-    if any(it and it[-1].text == '*' for it in items):
+    stars = [k for k, it in enumerate(items) if it and it[-1].text == '*']
+    if len(stars) > 1:
         return None
-    return items
+    if stars and ncols is not None:
+        # one '*' stands for the columns the others leave; each of them is a plain column
+        k = stars[0]
+        items[k:k + 1] = [[Tok('word', '_')]] * (ncols - len(items) + 1)
+    return None if stars and ncols is None else items
 
 
 def render_source(toks):
