@@ -104,7 +104,7 @@ Public Class FrmWareOutBack
     End Sub
 
     Private Sub CboCustomer_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboCustomer.EditValueChanged
-        Select Case Me.CboCustomer.EditValue.ToString
+        Select Case CStr(Me.CboCustomer.EditValue)
             Case Is = "" : ClearText()
             Case Else
                 If Not MyBllCustomer.Exists(Me.CboCustomer.EditValue.ToString) Then

@@ -480,7 +480,7 @@ Partial Class RptMoneyInOut
         Me.LblTitle.Padding = New DevExpress.XtraPrinting.PaddingInfo(2, 2, 0, 0, 100.0!)
         Me.LblTitle.ParentStyleUsing.UseFont = False
         Me.LblTitle.Size = New System.Drawing.Size(225, 25)
-        Me.LblTitle.Text = "商 品 采 购 单"
+        Me.LblTitle.Text = "采 购 付 款 单"
         Me.LblTitle.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleCenter
         '
         'XrTable5
