@@ -80,6 +80,120 @@ Public Class QueryReportTests
         Assert.Equal(New String() {"成功"}, ui.Captions.ToArray())
     End Sub
 
+    ''' <summary>采购/销售统计表: 日期范围内 (含末日) 的单据按商品汇总，范围外的不计</summary>
+    <Theory>
+    <InlineData("FrmWareIn", "CboProvide", "采购报表ToolStripMenuItem")>
+    <InlineData("FrmWareOut", "CboCustomer", "销售报表FToolStripMenuItem")>
+    Public Sub Rpt_SumsGoodsOfDocumentsInRange(ByVal entryForm As String, ByVal partyBox As String, ByVal menu As String)
+        Dim day As New Date(2003, 5, 31)
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim main As Form = ShowMain()
+                   Dim party As String = NewParty(partyBox)
+                   EnterDocument(entryForm, partyBox, party, day)
+                   EnterDocument(entryForm, partyBox, party, day.AddDays(1))
+                   Dim rpt As Form = OpenFromMenu(main, menu)
+                   UiRunner.Find(Of DateTimePicker)(rpt, "DateSmall").Value = day.AddDays(-30)
+                   UiRunner.Find(Of DateTimePicker)(rpt, "DateLarge").Value = day
+                   Click(rpt, "BtnFind")
+                   Dim grid As C1FlexGrid = UiRunner.Find(Of C1FlexGrid)(rpt, "FlexGridWare")
+                   Assert.Equal(2, grid.Rows.Count)
+                   Assert.Equal("25.0000|S1|个|2|12.5000|25.0000", String.Join("|", Enumerable.Range(2, 6).Select(Function(c) grid(1, c))))
+                   Assert.Equal("25.0元", UiRunner.Find(Of Label)(rpt, "LblSumMoney").Text)
+               End Sub)
+    End Sub
+
+    ''' <summary>收支统计: 八项金额按日期范围合计，单击一项列出它的明细</summary>
+    <Fact>
+    Public Sub MoneyReport_SumsEightKindsAndListsOne()
+        Dim day As New Date(2003, 6, 30)
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim main As Form = ShowMain()
+                   EnterDocument("FrmWareIn", "CboProvide", NewParty("CboProvide"), day)
+                   EnterDocument("FrmWareOutBack", "CboCustomer", NewParty("CboCustomer"), day, "4")
+                   Dim rpt As Form = OpenFromMenu(main, "收支统计TToolStripMenuItem")
+                   UiRunner.Find(Of DateTimePicker)(rpt, "DateSmall").Value = day
+                   UiRunner.Find(Of DateTimePicker)(rpt, "DateLarge").Value = day
+                   Click(rpt, "BtnFind")
+                   Dim sums As String() = Enumerable.Range(1, 8).Select(Function(i) UiRunner.Find(Of ButtonEdit)(rpt, "ButtonEdit" & i).Text).ToArray()
+                   Assert.Equal({"25.0", "10.0", "0.0", "0.0", "0.0", "0.0", "25.0", "4.0"}, sums)
+                   Dim eight As ButtonEdit = UiRunner.Find(Of ButtonEdit)(rpt, "ButtonEdit8")
+                   eight.GetType().GetMethod("PressButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(eight, {eight.Properties.Buttons(0)})
+                   Dim grid As C1FlexGrid = UiRunner.Find(Of C1FlexGrid)(rpt, "FlexGrid")
+                   Assert.Equal(2, grid.Rows.Count)
+                   Assert.Equal("经手人甲", grid(1, 2))
+                   Assert.Equal("4.00", grid(1, 6))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 应付/应收报表: 单位的余额为两张单据未付的部分，明细列出全部应付与实付；"显示最近"只列出构成余额的最近几笔，
+    ''' 打印明细的报表带着这几笔与合计
+    ''' </summary>
+    <Theory>
+    <InlineData("FrmWareIn", "CboProvide", "应付报表OToolStripMenuItem")>
+    <InlineData("FrmWareOut", "CboCustomer", "应收报表QToolStripMenuItem")>
+    Public Sub Should_ListsBalanceAndRecentEntries(ByVal entryForm As String, ByVal partyBox As String, ByVal menu As String)
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim main As Form = ShowMain()
+                   Dim party As String = NewParty(partyBox)
+                   EnterDocument(entryForm, partyBox, party, New Date(2003, 4, 1), "25")
+                   Dim second As String = EnterDocument(entryForm, partyBox, party, New Date(2003, 4, 2))
+                   Dim rpt As Form = OpenFromMenu(main, menu)
+                   Dim grid As C1FlexGrid = UiRunner.Find(Of C1FlexGrid)(rpt, "FlexGrid")
+                   Dim row As Integer = Enumerable.Range(1, grid.Rows.Count - 1).Single(Function(i) CStr(grid(i, 1)) = party)
+                   Assert.Equal("15.00", grid(row, 9))
+                   grid.Row = row
+                   '默认"显示最近": 只列出构成余额 15 的最近两笔 (第二张单据的应付 25 与实付 10)
+                   Dim history As C1FlexGrid = UiRunner.Find(Of C1FlexGrid)(rpt, "FlexGridHistory")
+                   Assert.Equal(4, history.Rows.Count)
+                   Assert.Equal(second, history(1, 1))
+                   Assert.Equal({"25.00", "10.00"}, {history(3, 7), history(3, 8)})
+                   MenuItem(rpt, "ToolPrintHistory").PerformClick()
+                   Dim text As String = PreviewText()
+                   Assert.Contains(second, text)
+                   Assert.Contains("|25.00|10.00|", text)
+                   UiRunner.Find(Of RadioButton)(rpt, "RadioAll").PerformClick()
+                   Assert.Equal(6, history.Rows.Count)
+                   Assert.Equal({"50.00", "35.00"}, {history(5, 7), history(5, 8)})
+                   '时间段 (含末日) 只列出第一张单据的两笔
+                   UiRunner.Find(Of DateTimePicker)(rpt, "DateSmall").Value = New Date(2003, 3, 1)
+                   UiRunner.Find(Of DateTimePicker)(rpt, "DateLarge").Value = New Date(2003, 4, 1)
+                   UiRunner.Find(Of RadioButton)(rpt, "RadioDate").PerformClick()
+                   Assert.Equal(4, history.Rows.Count)
+                   Assert.Equal({"25.00", "25.00"}, {history(3, 7), history(3, 8)})
+               End Sub)
+    End Sub
+
+    ''' <summary>对账单: 期初余额为开始日之前的往来，其后逐笔增减出余额</summary>
+    <Theory>
+    <InlineData("FrmWareIn", "CboProvide", "FrmShouldPayCheckAccount")>
+    <InlineData("FrmWareOut", "CboCustomer", "FrmShouldReceiptCheckAccount")>
+    Public Sub CheckAccount_RunsFromOpeningBalance(ByVal entryForm As String, ByVal partyBox As String, ByVal checkForm As String)
+        Dim day As New Date(2003, 7, 2)
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   ShowMain()
+                   Dim party As String = NewParty(partyBox)
+                   EnterDocument(entryForm, partyBox, party, day.AddDays(-1))
+                   Dim orderID As String = EnterDocument(entryForm, partyBox, party, day)
+                   '菜单以模式对话框打开它
+                   Dim frm As Form = CType(Activator.CreateInstance(GetType(USL.FrmMain).Assembly.GetType("USL." & checkForm)), Form)
+                   frm.Show()
+                   UiRunner.Find(Of LookUpEdit)(frm, partyBox).EditValue = party
+                   UiRunner.Find(Of DateTimePicker)(frm, "DateSmall").Value = day
+                   UiRunner.Find(Of DateTimePicker)(frm, "DateLarge").Value = day
+                   Click(frm, "BtnFind")
+                   Dim text As String = PreviewText()
+                   Assert.Matches("之前余额\|+15(\.0)?\|", text)
+                   Assert.Contains(orderID & "|", text)
+                   Assert.Contains("|40.0|", text)
+                   Assert.Contains("|30.0|", text)
+               End Sub)
+    End Sub
+
 #Region "录入与界面操作"
     ''' <summary>主窗体的默认实例 (查询窗体把单据窗体放进它)</summary>
     Private Shared Function ShowMain() As Form
@@ -130,7 +244,7 @@ Public Class QueryReportTests
     ''' <summary>
     ''' 在单据窗体中选单位，从商品列表把一件单价 12.5 元的新商品添加两次，实付 10 元，日期 day，保存；返回单号
     ''' </summary>
-    Private Shared Function EnterDocument(ByVal entryForm As String, ByVal partyBox As String, ByVal party As String, ByVal day As Date) As String
+    Private Shared Function EnterDocument(ByVal entryForm As String, ByVal partyBox As String, ByVal party As String, ByVal day As Date, Optional ByVal paid As String = "10") As String
         Dim wareID As String = "Q" & Now.Ticks
         Dim ware As New Model.Ware With {.WareID = wareID, .WareName = "查询商品" & wareID, .Unit = "个", .Material = "", .Spec = "S1", .CatalogID = "0", .Price = 12.5D, .Remark = ""}
         Call New BLL.Ware().Add(ware)
@@ -140,13 +254,15 @@ Public Class QueryReportTests
             chk.Checked = False
         Next
         UiRunner.Find(Of LookUpEdit)(frm, partyBox).EditValue = party
-        UiRunner.Find(Of DateTimePicker)(frm, "DateEvent").Value = day
+        For Each d As DateTimePicker In {"DateEvent", "DatePay", "DateReceipt", "DateBack"}.SelectMany(Function(n) frm.Controls.Find(n, True))
+            d.Value = day
+        Next
         Dim list As ListView = UiRunner.Find(Of ListView)(frm, "ListViewWare")
         list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = wareID).Selected = True
         Dim add As ToolStripItem = MenuItem(frm, "ToolAdd")
         add.PerformClick()
         add.PerformClick()
-        UiRunner.Find(Of TextBox)(frm, "TxtFactMoney").Text = "10"
+        UiRunner.Find(Of TextBox)(frm, "TxtFactMoney").Text = paid
         UiRunner.Find(Of Control)(frm, "TxtEventMan").Text = "经手人甲"
         UiRunner.Find(Of Control)(frm, "TxtPayMan").Text = "经手人甲"
         UiRunner.Find(Of Control)(frm, "TxtReceiptMan").Text = "经手人甲"
