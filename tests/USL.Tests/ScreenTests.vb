@@ -1,7 +1,7 @@
 Imports System.Data
 Imports MELSALIN
 
-''' <summary>菜单打开的界面: 软件注册、供应商信息、客户信息、修改单据</summary>
+''' <summary>菜单打开的界面: 软件注册、供应商/客户信息、采购员、修改密码、锁定、单位信息、数据恢复、修改单据</summary>
 <Collection("db")>
 Public Class ScreenTests
 
@@ -93,6 +93,97 @@ Public Class ScreenTests
                End Sub)
 
         Assert.Equal(New String() {"警告"}, ui.Captions.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WareInMan_AddedName_IsListedByPurchaseForm()
+        Dim name As String = "采购员" & Now.Ticks
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim man As New USL.FrmWareInMan
+                   man.Show()
+                   UiRunner.Find(Of TextBox)(man, "TxtName").Text = name
+                   UiRunner.Find(Of Button)(man, "BtnAdd").PerformClick()
+                   UiRunner.Find(Of Button)(man, "BtnClose").PerformClick()
+                   Assert.Equal(DialogResult.OK, man.DialogResult)
+                   Dim wareIn As New USL.FrmWareIn
+                   wareIn.Show()
+                   Assert.Contains(name, UiRunner.Find(Of DevExpress.XtraEditors.ComboBoxEdit)(wareIn, "TxtEventMan").Properties.Items.Cast(Of Object)().Select(Function(x) x.ToString()))
+               End Sub)
+
+        Assert.Empty(ui.Captions)
+    End Sub
+
+    <Fact>
+    Public Sub ChangePwd_WrongOldPassword_KeepsPassword()
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim frm As New USL.FrmChangePwd
+                   frm.Show()
+                   UiRunner.Find(Of TextBox)(frm, "TxtOldPwd").Text = "不对的密码"
+                   UiRunner.Find(Of TextBox)(frm, "TxtNewPwd").Text = "new"
+                   UiRunner.Find(Of TextBox)(frm, "TxtNewPwd2").Text = "new"
+                   UiRunner.Find(Of Button)(frm, "BtnOk").PerformClick()
+                   Assert.True(frm.Visible)
+               End Sub)
+
+        Assert.Equal(New String() {"警告"}, ui.Captions.ToArray())
+        Assert.Equal("", New BLL.Users().GetModel().UserPwd.Trim)
+    End Sub
+
+    <Fact>
+    Public Sub LockDialog_StaysUntilThePasswordIsGiven()
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim frm As New USL.FrmLockDialog
+                   frm.Show()
+                   Dim pwd As TextBox = UiRunner.Find(Of TextBox)(frm, "TxtPassword")
+                   pwd.Text = "不对的密码"
+                   UiRunner.Find(Of Button)(frm, "BtnOk").PerformClick()
+                   Assert.True(frm.Visible)
+                   pwd.Text = New BLL.Users().GetModel().UserPwd
+                   UiRunner.Find(Of Button)(frm, "BtnOk").PerformClick()
+                   Assert.False(frm.Visible)
+               End Sub)
+
+        Assert.Equal(New String() {"解锁失败"}, ui.Captions.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub CorpInf_SavesWhatThePrintedDocumentsShow()
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim frm As New USL.FrmCorpInf
+                   frm.Show()
+                   UiRunner.Find(Of TextBox)(frm, "TxtCorpName").Text = "示例商贸公司"
+                   UiRunner.Find(Of TextBox)(frm, "TxtCorpAccount").Text = "6222"
+                   UiRunner.Find(Of Button)(frm, "BtnSave").PerformClick()
+               End Sub)
+
+        Assert.Equal(New String() {"成功"}, ui.Captions.ToArray())
+        Dim corp As Model.Parameter = New BLL.Parameter().GetModel()
+        Assert.Equal("示例商贸公司", corp.CorpName.Trim)
+        Assert.Equal("6222", corp.CorpAccount.Trim)
+    End Sub
+
+    <Fact>
+    Public Sub DataRestore_BringsBackTheBackup()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ysyf" & Now.Ticks & ".bak")
+        Assert.True(New BLL.DataBase().BackUp(file))
+        Dim name As String = "备份后" & Now.Ticks
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   SaveParty(New USL.FrmProvide, name, "TxtShouldPay")
+                   Dim frm As New USL.FrmDataRestore
+                   frm.Show()
+                   UiRunner.Find(Of DevExpress.XtraEditors.ButtonEdit)(frm, "TxtFileName").Text = file
+                   Dim yes As Button = UiRunner.Find(Of Button)(frm, "BtnYes")
+                   yes.PerformClick()
+                   Assert.True(r.WaitFor(Function() yes.Enabled AndAlso ui.Captions.Count = 3), "恢复没有结束")
+               End Sub)
+
+        Assert.Equal(New String() {"成功", "确认", "成功"}, ui.Captions.ToArray())
+        Assert.Equal("", New BLL.Provide().GetProvideID(name))
     End Sub
 
     ''' <summary>在供应商/客户信息窗体中添加一个期初余额为 120.5 的单位并保存，返回它的编号</summary>
