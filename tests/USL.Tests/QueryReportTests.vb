@@ -73,6 +73,8 @@ Public Class QueryReportTests
                    Assert.Equal(3, payGrid.Rows.Count)
                    Assert.Equal("10.00", payGrid(1, 6))
                    Assert.Equal("10.00", payGrid(2, 6))
+                   MenuItem(pays, "查看单据LToolStripMenuItem").PerformClick()
+                   Assert.Contains(CStr(payGrid(1, 1)), PreviewText())
                    MenuItem(pays, "修改单据EToolStripMenuItem").PerformClick()
                    edit = main.MdiChildren.Single(Function(f) f.GetType().Name = entryForm)
                    Assert.Equal(orderID, UiRunner.Find(Of TextBox)(edit, "TxtEventID").Text)
@@ -158,6 +160,11 @@ Public Class QueryReportTests
                    UiRunner.Find(Of RadioButton)(rpt, "RadioAll").PerformClick()
                    Assert.Equal(6, history.Rows.Count)
                    Assert.Equal({"50.00", "35.00"}, {history(5, 7), history(5, 8)})
+                   Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), party & ".xls")
+                   AnswerSave(file)
+                   MenuItem(rpt, "ToolImportHistory").PerformClick()
+                   Assert.Contains(second, IO.File.ReadAllText(file))
+                   IO.File.Delete(file)
                    '时间段 (含末日) 只列出第一张单据的两笔
                    UiRunner.Find(Of DateTimePicker)(rpt, "DateSmall").Value = New Date(2003, 3, 1)
                    UiRunner.Find(Of DateTimePicker)(rpt, "DateLarge").Value = New Date(2003, 4, 1)
@@ -271,6 +278,23 @@ Public Class QueryReportTests
         Dim orderID As String = UiRunner.Find(Of TextBox)(frm, "TxtEventID").Text
         Click(frm, "BtnSave")
         Return orderID
+    End Function
+
+    ''' <summary>下一个保存文件对话框: 填入 path 并单击保存 (Mono 的对话框是一个普通窗体)</summary>
+    Private Shared Sub AnswerSave(ByVal path As String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim dlg As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso f.AcceptButton IsNot Nothing)
+                               If dlg Is Nothing Then Exit Sub
+                               t.Dispose()
+                               AllControls(dlg).OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                               dlg.AcceptButton.PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Function AllControls(ByVal owner As Control) As IEnumerable(Of Control)
+        Return owner.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
     ''' <summary>打开的报表预览窗口中各页的全部文字</summary>
