@@ -82,6 +82,46 @@ Public Class QueryReportTests
         Assert.Equal(New String() {"成功"}, ui.Captions.ToArray())
     End Sub
 
+    ''' <summary>单独开的付款/收款单 (没有原单据) 从查询中修改时在它自己的对话框中打开</summary>
+    <Theory>
+    <InlineData("FrmWareInPay", "CboProvide", "采购付款单查询SToolStripMenuItem")>
+    <InlineData("FrmWareOutPay", "CboCustomer", "销售收款单查询KToolStripMenuItem")>
+    <InlineData("FrmWareInBackPay", "CboProvide", "采购退款单查询TToolStripMenuItem")>
+    <InlineData("FrmWareOutBackPay", "CboCustomer", "销售退款单查询LToolStripMenuItem")>
+    Public Sub FindPay_EditsSlipInItsDialog(ByVal slipForm As String, ByVal partyBox As String, ByVal payMenu As String)
+        Dim opened As String = Nothing
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim main As Form = ShowMain()
+                   Dim party As String = NewParty(partyBox)
+                   '菜单以模式对话框打开它
+                   Dim slip As Form = CType(Activator.CreateInstance(GetType(USL.FrmMain).Assembly.GetType("USL." & slipForm)), Form)
+                   slip.Show()
+                   UiRunner.Find(Of CheckBox)(slip, "ChkPrintPayMoney").Checked = False
+                   UiRunner.Find(Of LookUpEdit)(slip, partyBox).EditValue = party
+                   UiRunner.Find(Of TextBox)(slip, "TxtPayMoney").Text = "7"
+                   Dim slipID As String = UiRunner.Find(Of TextBox)(slip, "TxtID").Text
+                   Click(slip, "BtnSave")
+
+                   Dim pays As Form = OpenFromMenu(main, payMenu)
+                   UiRunner.Find(Of CheckBox)(pays, "ChkID").Checked = True
+                   UiRunner.Find(Of TextBox)(pays, "TxtID").Text = slipID
+                   Click(pays, "BtnFind")
+                   Assert.Equal("7.00", UiRunner.Find(Of C1FlexGrid)(pays, "FlexGrid")(1, 6))
+                   Dim t As New Timer With {.Interval = 100}
+                   AddHandler t.Tick, Sub()
+                                          Dim dlg As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.GetType().Name = slipForm)
+                                          If dlg Is Nothing Then Exit Sub
+                                          t.Dispose()
+                                          opened = UiRunner.Find(Of TextBox)(dlg, "TxtID").Text
+                                          dlg.Close()
+                                      End Sub
+                   t.Start()
+                   MenuItem(pays, "修改单据EToolStripMenuItem").PerformClick()
+                   Assert.Equal(slipID, opened)
+               End Sub)
+    End Sub
+
     ''' <summary>采购/销售统计表: 日期范围内 (含末日) 的单据按商品汇总，范围外的不计</summary>
     <Theory>
     <InlineData("FrmWareIn", "CboProvide", "采购报表ToolStripMenuItem")>
