@@ -121,6 +121,7 @@ namespace DevExpress.XtraEditors
             {
                 dropDown = new ToolStripDropDown { Padding = Padding.Empty };
                 dropDown.Items.Add(new ToolStripControlHost(content) { Margin = Padding.Empty, Padding = Padding.Empty, AutoSize = false });
+                content.Font = Font; // the host gives it the drop-down's larger font, which the content was not sized for
             }
             content.Visible = true;
             dropDown.Items[0].Size = content.Size;
