@@ -91,6 +91,9 @@ namespace C1.Win.C1FlexGrid
             }
         }
 
+        /// <summary>The cell of the column named col (ColumnInfo has no names: a column is named by its caption).</summary>
+        public object this[string col] => this[grid.Cols.list.FindIndex(c => c.Caption == col)];
+
         public bool AllowMerging { get; set; }
 
         /// <summary>Row height in pixels; -1 uses Rows.DefaultSize.</summary>
