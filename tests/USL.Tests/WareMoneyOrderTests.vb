@@ -150,8 +150,14 @@ Public Class WareMoneyOrderTests
     <InlineData("CB", "FrmWareInBackPay")>
     <InlineData("XF", "FrmWareOutPay")>
     <InlineData("XB", "FrmWareOutBackPay")>
-    Public Sub Order_ByNumber_IsPrintedAndOpenedForEdit(ByVal prefix As String, ByVal form As String)
-        Dim number As String = NewOrder(prefix)
+    <InlineData("CF", "FrmWareIn", "CK")>
+    <InlineData("CB", "FrmWareInBack", "CT")>
+    <InlineData("XF", "FrmWareOut", "XK")>
+    <InlineData("XB", "FrmWareOutBack", "XT")>
+    Public Sub Order_ByNumber_IsPrintedAndOpenedForEdit(ByVal prefix As String, ByVal form As String, Optional ByVal parentPrefix As String = "")
+        '与单据一起记下的收付款打开的是它的单据
+        Dim parent As String = If(parentPrefix = "", "", NewOrder(parentPrefix))
+        Dim number As String = NewOrder(prefix, parent)
         Dim shown As String = Nothing
         Dim ui As New UiRunner
         ui.Run(Sub(r)
@@ -177,7 +183,7 @@ Public Class WareMoneyOrderTests
                End Sub)
 
         Assert.Empty(ui.Captions)
-        Assert.Equal(number, shown)
+        Assert.Equal(If(parent = "", number, parent), shown)
     End Sub
 
     <Theory>
@@ -298,8 +304,8 @@ Public Class WareMoneyOrderTests
         Return id
     End Function
 
-    ''' <summary>新建一张单据 (前缀 CK/CT/XK/XT) 或收付款单 (CF/CB/XF/XB)，返回单据号</summary>
-    Private Shared Function NewOrder(ByVal prefix As String) As String
+    ''' <summary>新建一张单据 (前缀 CK/CT/XK/XT) 或收付款单 (CF/CB/XF/XB, parent: 它所属的单据号)，返回单据号</summary>
+    Private Shared Function NewOrder(ByVal prefix As String, Optional ByVal parent As String = "") As String
         Dim supplier As Boolean = prefix.StartsWith("C")
         Dim party As String = NewParty(supplier, 0D)
         Dim number As String = prefix & Now.Ticks.ToString().Substring(7)
@@ -313,7 +319,7 @@ Public Class WareMoneyOrderTests
                 order = If(supplier, CObj(New Model.ProvideMoney With {.ID = New BLL.ProvideMoney().GetMaxID(), .ProvideID = party}),
                                      New Model.CustomerMoney With {.ID = New BLL.CustomerMoney().GetMaxID(), .CustomerID = party})
                 order.OrderType = If(prefix.EndsWith("F"), 1, 3)
-                order.ParentOrderID = ""
+                order.ParentOrderID = parent
                 order.Money = 40D
         End Select
         order.OrderID = number
