@@ -1,6 +1,7 @@
 Imports MELSALIN
+Imports MELSALIN.DBUtility
 
-''' <summary>启动: 启动画面的试用检查 → 登录 → 主窗体</summary>
+''' <summary>启动: 启动画面的试用检查 → 登录 → 主窗体; 连不上数据库时打开连接设置</summary>
 <Collection("db")>
 Public Class StartTests
 
@@ -42,5 +43,28 @@ Public Class StartTests
                End Sub)
 
         Assert.Equal(New String() {"登录失败"}, ui.Captions.ToArray())
+    End Sub
+    <Fact>
+    Public Sub Splash_DatabaseUnreachable_OpensConnectionSettings()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim closedPort As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        Dim saved As String = DbHelperSQL.connectionString
+        DbHelperSQL.connectionString = "Data Source=127.0.0.1," & closedPort & ";Initial Catalog=YSYF;User ID=sa;Password=sa;Connect Timeout=2"
+        Dim ui As New UiRunner
+        Try
+            ui.Run(Sub(r)
+                       Dim splash As New USL.FrmSplashScreen
+                       splash.Show()
+                       Assert.True(r.WaitFor(Function() UiRunner.Open(Of USL.FrmConn)() IsNot Nothing, 60), "连接设置窗体没有打开")
+                       Assert.Null(UiRunner.Open(Of USL.FrmLoginForm)())
+                       Assert.Equal("127.0.0.1," & closedPort, UiRunner.Find(Of TextBox)(UiRunner.Open(Of USL.FrmConn)(), "TxtServer").Text)
+                   End Sub)
+        Finally
+            DbHelperSQL.connectionString = saved
+        End Try
+
+        Assert.Equal(New String() {"错误"}, ui.Captions.ToArray())
     End Sub
 End Class
