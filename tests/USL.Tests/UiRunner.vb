@@ -25,9 +25,14 @@ Public Class UiRunner
         Return t
     End Function
 
+    Private Shared LastDone As ManualResetEventSlim
+
     Public Sub Run(ByVal body As Action(Of UiRunner))
+        '上一个测试卡在界面线程上时，后面的测试不再排队等待
+        If LastDone IsNot Nothing AndAlso Not LastDone.IsSet Then Throw New TimeoutException("界面线程仍在运行上一个没有结束的测试")
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEventSlim
+        LastDone = done
         Work.Add(Sub()
                      Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
                      AddHandler answer.Tick, AddressOf AnswerBoxes
