@@ -176,7 +176,7 @@ Public Class FrmMoneyReport
         Dim ReportMoney As String = ""
         Select Case PrintWho
             Case 1
-                ReportHead = "采购应收款"
+                ReportHead = "采购应付款"
                 ReportMoney = ButtonEdit1.Text
             Case 2
                 ReportHead = "采购实付款"
