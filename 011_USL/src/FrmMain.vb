@@ -356,6 +356,7 @@ Public Class FrmMain
 
     Private Sub IndexToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndexToolStripMenuItem.Click
         ' Default instance, as with the company settings dialog.
+        FrmReg.Hide() '启动画面打开的注册窗口可能还开着，隐藏后才能再以对话框显示
         FrmReg.ShowDialog()
     End Sub
 

@@ -214,7 +214,8 @@ namespace DevExpress.XtraTabbedMdi
                 strip.TabPages.Add(new TabPage(child.Text));
                 child.TextChanged += (s, e) => { int i = IndexOf(child); if (i >= 0) strip.TabPages[i].Text = child.Text; };
                 child.FormClosed += (s, e) => Remove(child);
-                child.WindowState = FormWindowState.Maximized;
+                // Mono lays out a maximized MDI child only once its Show has finished (set here, the first child stays at its normal size)
+                mdiParent.BeginInvoke((Action)(() => { if (!child.IsDisposed) child.WindowState = FormWindowState.Maximized; }));
             }
             int active = IndexOf(mdiParent.ActiveMdiChild);
             if (active >= 0 && strip.SelectedIndex != active)
