@@ -59,9 +59,9 @@ Public Class FileWindowToolTests
         Assert.Contains("6222000011112222", text)
     End Sub
 
-    ''' <summary>锁定后不能关闭锁定窗口，错误的密码不能解锁，登录密码解锁</summary>
+    ''' <summary>锁定后不能关闭锁定窗口，登录密码解锁 (错误的密码见 ScreenTests)</summary>
     <Fact>
-    Public Sub Lock_WrongPasswordAndClosingRefused_LoginPasswordUnlocks()
+    Public Sub Lock_ClosingRefused_LoginPasswordUnlocks()
         Dim ui As New UiRunner
         ui.Run(Sub(r)
                    Dim main As USL.FrmMain = OpenMain()
@@ -69,21 +69,18 @@ Public Class FileWindowToolTests
                                                Sub(f)
                                                    f.Close()
                                                    Assert.True(f.Visible)
-                                                   UiRunner.Find(Of TextBox)(f, "TxtPassword").Text = "不对的密码"
-                                                   UiRunner.Find(Of Button)(f, "BtnOk").PerformClick()
-                                                   Assert.True(f.Visible)
                                                    UiRunner.Find(Of TextBox)(f, "TxtPassword").Text = New BLL.Users().GetModel().UserPwd
                                                    UiRunner.Find(Of Button)(f, "BtnOk").PerformClick()
                                                End Sub)
                    Assert.False(CBool(GetType(USL.FrmMain).Assembly.GetType("USL.VarModule").GetField("WhetherLockCompurter").GetValue(Nothing)))
                End Sub)
 
-        Assert.Equal(New String() {"解锁失败"}, ui.Captions.ToArray())
+        Assert.Empty(ui.Captions)
     End Sub
 
-    ''' <summary>原密码错误、两次新密码不一致时不保存；都对时保存新密码</summary>
+    ''' <summary>两次新密码不一致时不保存，一致时保存新密码 (原密码错误见 ScreenTests)</summary>
     <Fact>
-    Public Sub ChangePwd_ChecksOldAndRepeatedPassword()
+    Public Sub ChangePwd_ChecksRepeatedPassword_SavesNew()
         Dim users As New BLL.Users
         Dim old As String = users.GetModel().UserPwd
         Dim saved As String = ""
@@ -93,11 +90,8 @@ Public Class FileWindowToolTests
                        Dim main As USL.FrmMain = OpenMain()
                        Modal(Of USL.FrmChangePwd)(Sub() Tool(main, "用户管理UToolStripMenuItem").PerformClick(),
                                                   Sub(f)
-                                                      UiRunner.Find(Of TextBox)(f, "TxtOldPwd").Text = old & "错"
-                                                      UiRunner.Find(Of TextBox)(f, "TxtNewPwd").Text = "新密码"
-                                                      UiRunner.Find(Of TextBox)(f, "TxtNewPwd2").Text = "新密码"
-                                                      UiRunner.Find(Of Button)(f, "BtnOk").PerformClick()
                                                       UiRunner.Find(Of TextBox)(f, "TxtOldPwd").Text = old
+                                                      UiRunner.Find(Of TextBox)(f, "TxtNewPwd").Text = "新密码"
                                                       UiRunner.Find(Of TextBox)(f, "TxtNewPwd2").Text = "新密码2"
                                                       UiRunner.Find(Of Button)(f, "BtnOk").PerformClick()
                                                       Assert.Equal(old, users.GetModel().UserPwd)
@@ -112,7 +106,7 @@ Public Class FileWindowToolTests
             users.Update(user)
         End Try
 
-        Assert.Equal(New String() {"警告", "警告", "成功"}, ui.Captions.ToArray())
+        Assert.Equal(New String() {"警告", "成功"}, ui.Captions.ToArray())
         Assert.Equal("新密码", saved)
     End Sub
 
