@@ -89,7 +89,7 @@ Public Class WareMoneyOrderTests
                    Modal(Of Form)(Sub() Tool(frm, "Tool导出").PerformClick(),
                                   Sub(dlg)
                                       dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = file
-                                      dlg.Controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
+                                      dlg.AcceptButton.PerformClick()
                                   End Sub, Nothing, Function(f) f.Controls.OfType(Of ComboBox)().Any())
                    '直接打印到默认打印机; 没有安装打印机时 PrintDocument 报告没有打印机
                    If Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then
