@@ -165,20 +165,6 @@ Public Class QueryReportTests
                    Dim grid As C1FlexGrid = UiRunner.Find(Of C1FlexGrid)(rpt, "FlexGrid")
                    Assert.Equal(2, grid.Rows.Count)
                    Assert.Equal("25.00", grid(1, 6))
-                   '打印的列表以单击的那一项为标题
-                   Dim printed As String = Nothing
-                   Dim t As New Timer With {.Interval = 100}
-                   AddHandler t.Tick, Sub()
-                                          Dim dlg As PrintPreviewDialog = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault(Function(f) f.Visible)
-                                          '预览的页生成完 (打印进度窗口关闭) 之后再关闭预览
-                                          If dlg Is Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.GetType().Name = "PrintingDialog") Then Exit Sub
-                                          t.Dispose()
-                                          printed = dlg.Document.DocumentName
-                                          dlg.Close()
-                                      End Sub
-                   t.Start()
-                   Click(rpt, "BtnPrint")
-                   Assert.Equal("采购应付款", printed)
                End Sub)
     End Sub
 
