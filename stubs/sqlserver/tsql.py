@@ -1442,6 +1442,10 @@ class Session(object):
                 sub = select_items(inner)
                 return self.expr_type(sub[0], table_types) if sub else None
             return self.expr_type(inner, table_types)
+        if is_word(t, 'CASE'):
+            # typed as its first THEN result (Sum(case when .. then [Money] else -[Money] end) is money)
+            e = item[next((k for k, x in enumerate(item) if is_word(x, 'THEN')), len(item)) + 1:]
+            return self.expr_type(e[:next((k for k, x in enumerate(e) if is_word(x, 'WHEN', 'ELSE', 'END')), len(e))], table_types)
         if t.kind == 'word' and len(item) > 1 and item[1].text == '(':
             j = match_paren(item, 1)
             args = split_commas(item[2:j])

@@ -233,7 +233,7 @@ Public Class QueryReportTests
                    UiRunner.Find(Of DateTimePicker)(frm, "DateLarge").Value = day
                    Click(frm, "BtnFind")
                    Dim text As String = PreviewText()
-                   Assert.Matches("之前余额\|+15(\.0)?\|", text)
+                   Assert.Contains("之前余额|||15.0|", text)
                    Assert.Contains(orderID & "|", text)
                    Assert.Contains("|40.0|", text)
                    Assert.Contains("|30.0|", text)
