@@ -213,11 +213,11 @@ Public Class QueryReportTests
                End Sub)
     End Sub
 
-    ''' <summary>对账单: 期初余额为开始日之前的往来，其后逐笔增减出余额</summary>
+    ''' <summary>对账单: 期初余额为开始日之前的往来，其后单据、付款、退货、退款逐笔增减出余额</summary>
     <Theory>
-    <InlineData("FrmWareIn", "CboProvide", "FrmShouldPayCheckAccount")>
-    <InlineData("FrmWareOut", "CboCustomer", "FrmShouldReceiptCheckAccount")>
-    Public Sub CheckAccount_RunsFromOpeningBalance(ByVal entryForm As String, ByVal partyBox As String, ByVal checkForm As String)
+    <InlineData("FrmWareIn", "FrmWareInBack", "CboProvide", "FrmShouldPayCheckAccount")>
+    <InlineData("FrmWareOut", "FrmWareOutBack", "CboCustomer", "FrmShouldReceiptCheckAccount")>
+    Public Sub CheckAccount_RunsFromOpeningBalance(ByVal entryForm As String, ByVal returnForm As String, ByVal partyBox As String, ByVal checkForm As String)
         Dim day As New Date(2003, 7, 2)
         Dim ui As New UiRunner
         ui.Run(Sub(r)
@@ -225,6 +225,7 @@ Public Class QueryReportTests
                    Dim party As String = NewParty(partyBox)
                    EnterDocument(entryForm, partyBox, party, day.AddDays(-1))
                    Dim orderID As String = EnterDocument(entryForm, partyBox, party, day)
+                   Dim returnID As String = EnterDocument(returnForm, partyBox, party, day, "4")
                    '菜单以模式对话框打开它
                    Dim frm As Form = CType(Activator.CreateInstance(GetType(USL.FrmMain).Assembly.GetType("USL." & checkForm)), Form)
                    frm.Show()
@@ -237,6 +238,10 @@ Public Class QueryReportTests
                    Assert.Contains(orderID & "|", text)
                    Assert.Contains("|40.0|", text)
                    Assert.Contains("|30.0|", text)
+                   '退货减少 25，退款增加 4
+                   Assert.Contains(returnID & "|[查询商品", text)
+                   Assert.Contains("|25.0|5.0|", text)
+                   Assert.Contains("|4.0||9.0|", text)
                End Sub)
     End Sub
 
