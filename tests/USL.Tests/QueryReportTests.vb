@@ -16,8 +16,8 @@ Public Class QueryReportTests
         {"FrmWareOutBack", "CboCustomer", "销售退货查询VToolStripMenuItem", "销售退款单查询LToolStripMenuItem", "FrmFindWareOutBackPay"}}
 
     ''' <summary>
-    ''' 录入一张单据 (两件商品 12.5 元，实付 10 元)，在单据查询中按单位和当天日期查到它，合计行与商品明细正确，
-    ''' 右键修改打开单据窗体，查看显示单据；在付款/收款查询中查到它的实付款，修改打开原单据。
+    ''' 录入一张单据 (两件商品 12.5 元，实付 10 元)，在单据查询中用全部条件 (单号、单位、经手人、当天日期、已完成) 查到它，合计行与商品明细正确，
+    ''' 右键修改打开单据窗体，查看显示单据；在付款/收款查询中 (单位、经手人、日期、结算方式) 查到它的实付款，查看显示付款单，修改打开原单据。
     ''' </summary>
     <Theory>
     <MemberData(NameOf(Documents))>
