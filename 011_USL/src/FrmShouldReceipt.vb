@@ -1,6 +1,6 @@
 Imports MELSALIN.BLL
 Imports MELSALIN.Common
-Imports C1.Win.C1FlexGrid
+Imports C1.Win.C1FlexGrid.CellStyleEnum
 ''' <summary>
 ''' Report form with two lists: parties with money still owed (FlexGrid) and the money entries of
 ''' the selected party (FlexGridHistory). BlnAccountConfusion is compared as the text "True" or

@@ -45,8 +45,9 @@ namespace C1.Win.C1FlexGrid
     public enum FocusRectEnum { None }
     public enum SelectionModeEnum { Row }
     public enum KeyActionEnum { None, MoveAcross }
-    /// <summary>Imported by the project only.</summary>
-    public enum CellStyleEnum { }
+    /// <summary>Imported by the project only (as a type import, which uses none of its members): a class with
+    /// no members, so the import brings no shared member such as Enum.Format into the importing file.</summary>
+    public static class CellStyleEnum { }
 
     [Flags]
     public enum FileFlags { IncludeFixedCells = 1 }
