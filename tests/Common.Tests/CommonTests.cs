@@ -45,6 +45,14 @@ namespace Common.Tests
         }
 
         [Fact]
+        public void ChineseCalender_LastYearOfTheTableStartsAtItsNewYear()
+        {
+            // 2011 的正月初一是公历 2 月 3 日
+            Assert.Equal("2011正初一", ChineseCalenderInf.GetChineseCalender(new System.DateTime(2011, 2, 3)));
+            Assert.Equal("2011五十四", ChineseCalenderInf.GetChineseCalender(new System.DateTime(2011, 6, 15)));
+        }
+
+        [Fact]
         public void ConvertMoneyToUpper_ZerosInsideTheAmount()
         {
             Assert.Equal("壹佰贰拾叁元肆角伍分", StringPlus.ConvertMoneyToUpper(123.45m));
