@@ -93,8 +93,7 @@ Public Class FrmWareInBack
     Private Sub CboProvide_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CboProvide.EditValueChanged
         Dim strID As String = If(CboProvide.EditValue IsNot Nothing, CboProvide.EditValue.ToString, Nothing)
         If strID IsNot Nothing Then
-            ' An empty or unknown supplier clears the labels; LblShouldPayMoney is not among those
-            ' cleared.
+            ' An empty or unknown supplier clears the labels.
             If strID = "" Then GoTo NoSuchProvide
             If MyBllProvide.Exists(strID) Then
                 Dim Mdl As MELSALIN.Model.Provide = MyBllProvide.GetModel(strID)
@@ -131,6 +130,7 @@ NoSuchProvide:
         LblMobile.Text = ""
         LblAddress.Text = ""
         LblRemark.Text = ""
+        LblShouldPayMoney.Text = ""
     End Sub
     Private Sub CboWareType_CatalogIDChange(ByVal OldCatalogID As String, ByVal NewCatalogID As String) Handles CboWareType.CatalogIDChange
         FillListView(NewCatalogID)

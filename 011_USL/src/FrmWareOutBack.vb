@@ -139,6 +139,7 @@ Public Class FrmWareOutBack
         Me.LblMobile.Text = ""
         Me.LblAddress.Text = ""
         Me.LblRemark.Text = ""
+        Me.LblShouldPayMoney.Text = ""
     End Sub
 
     '商品类别发生改变后重新填充ListView的值

@@ -101,6 +101,9 @@ Public Class DocumentEntryTests
                    orderID = UiRunner.Find(Of TextBox)(frm, "TxtEventID").Text
                    UiRunner.Find(Of Control)(frm, "CboProvide").Text = New BLL.Provide().GetModel(supplier).ProvideName
                    Assert.Equal("100.00", UiRunner.Find(Of Label)(frm, "LblShouldPayMoney").Text)
+                   UiRunner.Find(Of Control)(frm, "CboProvide").Text = "" '清空供应商: 应付款也清空
+                   Assert.Equal("", UiRunner.Find(Of Label)(frm, "LblShouldPayMoney").Text)
+                   UiRunner.Find(Of Control)(frm, "CboProvide").Text = New BLL.Provide().GetModel(supplier).ProvideName
                    AddFromList(frm, a)
                    EditCell(UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare"), 1, 6, "3")
                    UiRunner.Find(Of TextBox)(frm, "TxtFactMoney").Text = "5"
@@ -134,6 +137,7 @@ Public Class DocumentEntryTests
                    lookup.Text = New BLL.Customer().GetModel(customer).CustomerName
                    lookup.Text = "" '清空客户: 客户资料也清空
                    Assert.Equal("", UiRunner.Find(Of Label)(frm, "LblName").Text)
+                   Assert.Equal("", UiRunner.Find(Of Label)(frm, "LblShouldPayMoney").Text)
                    lookup.Text = New BLL.Customer().GetModel(customer).CustomerName
                    Assert.Equal("50.00", UiRunner.Find(Of Label)(frm, "LblShouldPayMoney").Text)
                    AddByCode(frm, a)
