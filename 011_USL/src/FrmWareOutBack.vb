@@ -441,7 +441,7 @@ Public Class FrmWareOutBack
             ' should-refund amount.
             .OrderType = 2
             .ParentOrderID = MdlWareOutBack.OrderID.Trim
-            .Remark = "采购退单""" & MdlWareOutBack.OrderID.Trim & """的应退款"
+            .Remark = "销售退单""" & MdlWareOutBack.OrderID.Trim & """的应退款"
             .ComeAndGoShouldMoney = MdlWareOutBack.ComeAndGoShouldMoney
         End With
         With MdlPayMoney
@@ -460,7 +460,7 @@ Public Class FrmWareOutBack
             ' WareOutBackPayMaxID counter.
             .OrderType = 3
             .ParentOrderID = MdlWareOutBack.OrderID.Trim
-            .Remark = "采购退单""" & MdlWareOutBack.OrderID.Trim & """的实退款"
+            .Remark = "销售退单""" & MdlWareOutBack.OrderID.Trim & """的实退款"
             .ComeAndGoShouldMoney = MdlWareOutBack.ComeAndGoShouldMoney
         End With
 

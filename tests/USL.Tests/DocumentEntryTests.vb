@@ -150,6 +150,7 @@ Public Class DocumentEntryTests
                    Assert.True(frm.IsDisposed)
                    Assert.Contains("销 售 退 货 单", PreviewTexts())
                    Assert.Contains("销 售 退 款 单", PreviewTexts())
+                   Assert.Contains("销售退单""" & orderID & """的实退款", PreviewTexts())
                End Sub)
 
         Assert.Equal(New String() {"成功"}, ui.Captions.ToArray())
