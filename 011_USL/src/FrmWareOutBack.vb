@@ -35,8 +35,8 @@ Public Class FrmWareOutBack
             .DataSource = dv
 
             '添加需要显示的列 
-            .Columns.Add((New DevExpress.XtraEditors.Controls.LookUpColumnInfo("CustomerID", "供应商编号", 0)))
-            .Columns.Add((New DevExpress.XtraEditors.Controls.LookUpColumnInfo("CustomerName", "供应商名称", 150)))
+            .Columns.Add((New DevExpress.XtraEditors.Controls.LookUpColumnInfo("CustomerID", "客户编号", 0)))
+            .Columns.Add((New DevExpress.XtraEditors.Controls.LookUpColumnInfo("CustomerName", "客户名称", 150)))
 
             '显示的列 
             .DisplayMember = "CustomerName"
