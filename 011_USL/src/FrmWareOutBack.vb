@@ -565,7 +565,7 @@ Public Class FrmWareOutBack
         ValidateData = False
         ' The Nothing test must come before ToString.
         If (Me.CboCustomer.EditValue Is Nothing) OrElse (Me.CboCustomer.EditValue.ToString.Trim = "") Then
-            MsgBox("供应商名称不能为空，请首先选择供应商，如果供应商不存在，请新建供应商！", MsgBoxStyle.Exclamation, "警告")
+            MsgBox("客户名称不能为空，请首先选择客户，如果客户不存在，请新建客户！", MsgBoxStyle.Exclamation, "警告")
             Me.CboCustomer.SelectAll()
         ElseIf Me.TxtEventID.Text.Trim = "" Then
             MsgBox("退货单号不能为空，请输入退货单号！", MsgBoxStyle.Exclamation, "警告")
@@ -587,7 +587,7 @@ Public Class FrmWareOutBack
             End If
             ' A count of 1 means only the header row is present.
             If Me.FlexGridWare.Rows.Count <= 1 Then
-                MsgBox("采购退货商品列表不能为空，请先在商品列表中添加商品！", MsgBoxStyle.Exclamation, "警告")
+                MsgBox("销售退货商品列表不能为空，请先在商品列表中添加商品！", MsgBoxStyle.Exclamation, "警告")
             Else
                 Return True
             End If
