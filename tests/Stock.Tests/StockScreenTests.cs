@@ -97,6 +97,30 @@ namespace Stock.Tests
         }
 
         [Fact]
+        public void GoodsAddedToAStockTakeOnEditAreSetToTheirCount()
+        {
+            Seed.StockIn("补盘钳子", "", 10, 1, DateTime.Today);
+            Seed.StockIn("补盘锤子", "", 5, 1, DateTime.Today);
+            string orderID;
+            using (FrmStockWareCheck frm = new FrmStockWareCheck())
+            {
+                frm.Show();
+                frm.FlexGridDetail.AddItem("\tW08\t补盘钳子\t个\t\t\t10\t6");
+                Assert.True(frm.SaveOrder());
+                orderID = frm.strOrderID;
+            }
+            // 修改盘点单时新加一行:库存应为实盘数量,而非在账面数量上再加
+            using (FrmStockWareCheck frm = new FrmStockWareCheck { IsAdding = false, strOrderID = orderID })
+            {
+                frm.Show();
+                frm.FlexGridDetail.AddItem("\tW09\t补盘锤子\t个\t\t\t5\t3");
+                Assert.True(frm.SaveOrder());
+            }
+            Assert.Equal(6m, Seed.OnHand("补盘钳子"));
+            Assert.Equal(3m, Seed.OnHand("补盘锤子"));
+        }
+
+        [Fact]
         public void BrowseFindsByNameAndSpecWithCurrentPrice()
         {
             Seed.StockIn("浏览锉刀", "200mm", 2, 3, DateTime.Today);

@@ -228,8 +228,8 @@ namespace MELSALIN.BLL
                         {
                             NewModel = MyBllStockWare.GetModelUniteField(strUniteField);
                         }
-                        // Uses the stock recorded before the old count, or 0 if the item was not
-                        // in it, e.g. old stock 8 and new count 6 give -2.
+                        // Uses the stock recorded before the old count, or the current stock if the
+                        // item was not in it, e.g. old stock 8 and new count 6 give -2.
                         NewModel.ACount = -GetOldStockCount(strUniteField, MyOldDetail) + MyModelDetail.CheckCount;
                         MySQLList.Add(dalStockWare.SqlToTransactionUpdate(NewModel));
                     }
@@ -257,7 +257,8 @@ namespace MELSALIN.BLL
                     return MyDr.StockCount;
                 }
             }
-            return 0;
+            MELSALIN.Model.StockWare MyStockWare = MyBllStockWare.GetModelUniteField(strUniteField);
+            return MyStockWare == null ? 0 : MyStockWare.ACount;
         }
 
         /// <summary>
