@@ -194,7 +194,7 @@ Public Class FrmPayType
             Dim MyID As String
             Dim MyName As String = FlexGrid.Item(FlexGrid.Row, 2).ToString.Trim
             MyID = FlexGrid.Item(FlexGrid.Row, 1).ToString.Trim
-            If MsgBox("你真到要删除名称为""" & MyName & """的职务吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "确认") = MsgBoxResult.Yes Then
+            If MsgBox("你真到要删除名称为""" & MyName & """的结算方式吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "确认") = MsgBoxResult.Yes Then
                 Try
                     MyBllPayType.Delete(MyID)
                 Catch ex As Exception
