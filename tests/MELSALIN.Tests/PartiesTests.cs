@@ -12,20 +12,20 @@ namespace MELSALIN.Tests
         }
 
         [Fact]
-        public void OpeningBalanceAddsOwedAndRefundsAndTakesOffPaymentsAndReturnsBeforeTheDate()
+        public void OpeningBalanceIsTheStoredBalanceLessOwedAndRefundsPlusPaymentsAndReturnsFromTheDateOn()
         {
             Provide provides = new Provide();
             string provideID = provides.GetMaxId();
-            provides.Add(new Model.Provide { ProvideID = provideID, ProvideName = "期初供应商" + provideID });
+            provides.Add(new Model.Provide { ProvideID = provideID, ProvideName = "期初供应商" + provideID, ShouldPay = 200m });
             ProvideMoney money = new ProvideMoney();
             decimal[] amounts = { 100m, 30m, 10m, 5m };
             for (int type = 0; type < 4; type++)
             {
-                money.Add(new Model.ProvideMoney { ID = money.GetMaxID(), OrderID = "CF" + type, ProvideID = provideID, MoneyDate = new DateTime(2024, 5, 10), Money = amounts[type], OrderType = type });
+                money.Add(new Model.ProvideMoney { ID = money.GetMaxID(), OrderID = "CF" + type, ProvideID = provideID, MoneyDate = new DateTime(2024, 6, 1 + type), Money = amounts[type], OrderType = type });
             }
-            money.Add(new Model.ProvideMoney { ID = money.GetMaxID(), OrderID = "CK9", ProvideID = provideID, MoneyDate = new DateTime(2024, 6, 1), Money = 1000m, OrderType = 0 });
+            money.Add(new Model.ProvideMoney { ID = money.GetMaxID(), OrderID = "CK9", ProvideID = provideID, MoneyDate = new DateTime(2024, 5, 31), Money = 1000m, OrderType = 0 });
 
-            Assert.Equal(65m, money.GetEndDateShouldPay("2024-06-01", provideID));
+            Assert.Equal(135m, money.GetEndDateShouldPay("2024-06-01", provideID));
         }
 
         [Fact]

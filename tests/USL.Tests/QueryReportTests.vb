@@ -213,7 +213,7 @@ Public Class QueryReportTests
                End Sub)
     End Sub
 
-    ''' <summary>对账单: 期初余额为开始日之前的往来，其后单据、付款、退货、退款逐笔增减出余额</summary>
+    ''' <summary>对账单: 期初余额为单位现有余额 (含新建时的 100) 减去开始日起的往来，其后单据、付款、退货、退款逐笔增减到现有余额</summary>
     <Theory>
     <InlineData("FrmWareIn", "FrmWareInBack", "CboProvide", "FrmShouldPayCheckAccount")>
     <InlineData("FrmWareOut", "FrmWareOutBack", "CboCustomer", "FrmShouldReceiptCheckAccount")>
@@ -222,7 +222,7 @@ Public Class QueryReportTests
         Dim ui As New UiRunner
         ui.Run(Sub(r)
                    ShowMain()
-                   Dim party As String = NewParty(partyBox)
+                   Dim party As String = NewParty(partyBox, 100D)
                    EnterDocument(entryForm, partyBox, party, day.AddDays(-1))
                    Dim orderID As String = EnterDocument(entryForm, partyBox, party, day)
                    Dim returnID As String = EnterDocument(returnForm, partyBox, party, day, "4")
@@ -234,14 +234,16 @@ Public Class QueryReportTests
                    UiRunner.Find(Of DateTimePicker)(frm, "DateLarge").Value = day
                    Click(frm, "BtnFind")
                    Dim text As String = PreviewText()
-                   Assert.Contains("之前余额|||15.0|", text)
+                   Assert.Contains("之前余额|||115.0|", text)
                    Assert.Contains(orderID & "|", text)
-                   Assert.Contains("|40.0|", text)
-                   Assert.Contains("|30.0|", text)
+                   Assert.Contains("|140.0|", text)
+                   Assert.Contains("|130.0|", text)
                    '退货减少 25，退款增加 4
                    Assert.Contains(returnID & "|[查询商品", text)
-                   Assert.Contains("|25.0|5.0|", text)
-                   Assert.Contains("|4.0||9.0|", text)
+                   Assert.Contains("|25.0|105.0|", text)
+                   Assert.Contains("|4.0||109.0|", text)
+                   Dim stored As Decimal = If(partyBox = "CboProvide", New BLL.Provide().GetModel(party).ShouldPay, New BLL.Customer().GetModel(party).ShouldReceipt)
+                   Assert.Equal(109D, stored)
                End Sub)
     End Sub
 
@@ -277,18 +279,18 @@ Public Class QueryReportTests
         UiRunner.Find(Of DateTimePicker)(find, "DateLarge").Value = day
     End Sub
 
-    ''' <summary>新建一个供应商或客户 (余额 0)，返回编号</summary>
-    Private Shared Function NewParty(ByVal partyBox As String) As String
+    ''' <summary>新建一个供应商或客户 (余额 balance)，返回编号</summary>
+    Private Shared Function NewParty(ByVal partyBox As String, Optional ByVal balance As Decimal = 0) As String
         Dim name As String = "查询单位" & Now.Ticks
         If partyBox = "CboProvide" Then
             Dim bll As New BLL.Provide
             Dim id As String = bll.GetMaxId()
-            bll.Add(New Model.Provide With {.ProvideID = id, .ProvideName = name})
+            bll.Add(New Model.Provide With {.ProvideID = id, .ProvideName = name, .ShouldPay = balance})
             Return id
         End If
         Dim bllC As New BLL.Customer
         Dim idC As String = bllC.GetMaxId()
-        bllC.Add(New Model.Customer With {.CustomerID = idC, .CustomerName = name})
+        bllC.Add(New Model.Customer With {.CustomerID = idC, .CustomerName = name, .ShouldReceipt = balance})
         Return idC
     End Function
 

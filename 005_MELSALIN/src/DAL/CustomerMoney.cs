@@ -218,13 +218,14 @@ namespace MELSALIN.DAL
 		}
 
 		/// <summary>
-		/// 截止某日(不含当日)的应收款:应收款、退款加,实收款、应退款减
+		/// 截止某日(不含当日)的应收款:客户现有的应收款,减去当日起的往来(应收款、退款加,实收款、应退款减)
 		/// </summary>
 		public decimal GetEndDateShouldReceipt(string EndDate, string strCustomerID)
 		{
 			StringBuilder strSql=new StringBuilder();
-			strSql.Append("select Sum(case when OrderType=0 or OrderType=3 then [Money] else -[Money] end) from CustomerMoney");
-			strSql.Append(" where CustomerID=@CustomerID and MoneyDate<@EndDate");
+			strSql.Append("select isnull((select ShouldReceipt from Customer where CustomerID=@CustomerID),0)");
+			strSql.Append(" - isnull((select Sum(case when OrderType=0 or OrderType=3 then [Money] else -[Money] end) from CustomerMoney");
+			strSql.Append(" where CustomerID=@CustomerID and MoneyDate>=@EndDate),0)");
 			SqlParameter[] parameters = {
 					new SqlParameter("@CustomerID", SqlDbType.VarChar,17),
 					new SqlParameter("@EndDate", SqlDbType.DateTime)};

@@ -196,13 +196,14 @@ namespace MELSALIN.DAL
 		}
 
 		/// <summary>
-		/// 截止某日(不含当日)的应付款:应付款、退款加,实付款、应退款减
+		/// 截止某日(不含当日)的应付款:供应商现有的应付款,减去当日起的往来(应付款、退款加,实付款、应退款减)
 		/// </summary>
 		public decimal GetEndDateShouldPay(string EndDate, string strProvideID)
 		{
 			StringBuilder strSql=new StringBuilder();
-			strSql.Append("select Sum(case when OrderType=0 or OrderType=3 then [Money] else -[Money] end) from ProvideMoney");
-			strSql.Append(" where ProvideID=@ProvideID and MoneyDate<@EndDate");
+			strSql.Append("select isnull((select ShouldPay from Provide where ProvideID=@ProvideID),0)");
+			strSql.Append(" - isnull((select Sum(case when OrderType=0 or OrderType=3 then [Money] else -[Money] end) from ProvideMoney");
+			strSql.Append(" where ProvideID=@ProvideID and MoneyDate>=@EndDate),0)");
 			SqlParameter[] parameters = {
 					new SqlParameter("@ProvideID", SqlDbType.VarChar,17),
 					new SqlParameter("@EndDate", SqlDbType.DateTime)};
