@@ -258,8 +258,9 @@ Public Class FrmWareIn
             Dim WareID As String = CurListViewItem.Text.Trim
             Dim RowIndex As Integer = ExistWareRow(WareID)
             If RowIndex > 0 Then
-                '如果灵务已存在，只增加数量
+                '如果灵务已存在，增加数量并重算金额
                 FlexGridWare(RowIndex, 6) = Val(FlexGridWare(RowIndex, 6).ToString()) + 1
+                FlexGridWare(RowIndex, 8) = Format(Val(FlexGridWare(RowIndex, 6).ToString()) * Val(FlexGridWare(RowIndex, 7).ToString()), "0.00")
                 FlexGridWare.Row = RowIndex
             Else
                 Dim str1 As String = ""
@@ -296,8 +297,9 @@ Public Class FrmWareIn
                     MyModelWare = MybllWare.GetModel(WareID)
                     Dim RowIndex As Integer = ExistWareRow(MyModelWare.WareID)
                     If RowIndex > 0 Then
-                        '如果灵务已存在，只增加数量
+                        '如果灵务已存在，增加数量并重算金额
                         FlexGridWare(RowIndex, 6) = Val(FlexGridWare(RowIndex, 6).ToString()) + 1
+                        FlexGridWare(RowIndex, 8) = Format(Val(FlexGridWare(RowIndex, 6).ToString()) * Val(FlexGridWare(RowIndex, 7).ToString()), "0.00")
                     Else
                         Dim str1 As String = ""
                         str1 &= Chr(9) & String.Format("{0}", MyModelWare.WareID.Trim)       '商品编号

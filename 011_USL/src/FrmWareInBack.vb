@@ -205,10 +205,11 @@ NoSuchProvide:
         Dim TmpID As String = CurListViewItem.Text.Trim
         Dim Row As Integer = ExistWareRow(TmpID)
         ' An item already in the grid gets its quantity raised by one instead of a second row. The
-        ' amount column is not recalculated here, only the total.
+        ' amount column becomes quantity × price, and the total is refreshed.
         If Row > 0 Then
             '已经有这行
             FlexGridWare(Row, 6) = Val(FlexGridWare(Row, 6).ToString) + 1
+            FlexGridWare(Row, 8) = Format(Val(FlexGridWare(Row, 6).ToString) * Val(FlexGridWare(Row, 7).ToString), "0.00")
             FlexGridWare.Row = Row
         Else
             Dim str As String
@@ -245,6 +246,7 @@ NoSuchProvide:
                 If Row > 0 Then
                     '已经有这行
                     FlexGridWare(Row, 6) = Val(FlexGridWare(Row, 6).ToString) + 1
+                    FlexGridWare(Row, 8) = Format(Val(FlexGridWare(Row, 6).ToString) * Val(FlexGridWare(Row, 7).ToString), "0.00")
                 Else
                     Dim str As String
                     str = "" '空一个字段

@@ -235,8 +235,9 @@ Public Class FrmWareOut
             Dim WareRow As Integer = ExistWareRow(WareID)
             If WareRow > 0 Then
                 ' A repeated ware raises the quantity by one instead of adding a second row.
-                ' Column 8 is not touched here, and the order total comes from RefreshShouldMoney.
+                ' Column 8 becomes quantity × price, and the order total comes from RefreshShouldMoney.
                 Me.FlexGridWare.Item(WareRow, 6) = Val(Me.FlexGridWare.Item(WareRow, 6).ToString) + 1
+                Me.FlexGridWare.Item(WareRow, 8) = Format(Val(Me.FlexGridWare.Item(WareRow, 6).ToString) * Val(Me.FlexGridWare.Item(WareRow, 7).ToString), "0.00")
                 Me.FlexGridWare.Row = WareRow
             Else
                 Dim StrItem As String
@@ -280,6 +281,7 @@ Public Class FrmWareOut
         Dim WareRow As Integer = ExistWareRow(MyMdlWare.WareID)
         If WareRow > 0 Then
             Me.FlexGridWare.Item(WareRow, 6) = Val(Me.FlexGridWare.Item(WareRow, 6).ToString) + 1
+            Me.FlexGridWare.Item(WareRow, 8) = Format(Val(Me.FlexGridWare.Item(WareRow, 6).ToString) * Val(Me.FlexGridWare.Item(WareRow, 7).ToString), "0.00")
         Else
             Dim StrItem As String
             StrItem = ""

@@ -221,6 +221,7 @@ Public Class FrmWareOutBack
                 ' Adding a ware already in the grid raises its amount by one instead of adding a
                 ' second row.
                 Me.FlexGridWare.Item(ExistRow, 6) = Val(Me.FlexGridWare.Item(ExistRow, 6).ToString) + 1
+                Me.FlexGridWare.Item(ExistRow, 8) = Format(Val(Me.FlexGridWare.Item(ExistRow, 6).ToString) * Val(Me.FlexGridWare.Item(ExistRow, 7).ToString), "0.00")
                 Me.FlexGridWare.Row = ExistRow
             Else
                 Dim Item As String = ""
@@ -252,6 +253,7 @@ Public Class FrmWareOutBack
                     Dim ExistRow As Integer = ExistWareRow(mdlWare.WareID)
                     If ExistRow > 0 Then
                         Me.FlexGridWare.Item(ExistRow, 6) = Val(Me.FlexGridWare.Item(ExistRow, 6).ToString) + 1
+                        Me.FlexGridWare.Item(ExistRow, 8) = Format(Val(Me.FlexGridWare.Item(ExistRow, 6).ToString) * Val(Me.FlexGridWare.Item(ExistRow, 7).ToString), "0.00")
                     Else
                         Dim Item As String = ""
                         Item += vbTab + String.Format("{0}", mdlWare.WareID.Trim)
