@@ -36,6 +36,7 @@ Partial Class FrmCorpInf
         Me.TxtCorpAccount = New System.Windows.Forms.TextBox()
         Me.LblCorpOtherAccount = New System.Windows.Forms.Label()
         Me.TxtCorpOtherAccount = New System.Windows.Forms.TextBox()
+        Me.ChkUseAutoStock = New System.Windows.Forms.CheckBox()
         Me.LblLogo = New System.Windows.Forms.Label()
         Me.PictureLogo = New System.Windows.Forms.PictureBox()
         Me.BtnSelectLogo = New System.Windows.Forms.Button()
@@ -151,6 +152,15 @@ Partial Class FrmCorpInf
         Me.TxtCorpOtherAccount.TabIndex = 13
         Me.TxtCorpOtherAccount.Name = "TxtCorpOtherAccount"
         '
+        'ChkUseAutoStock
+        '
+        Me.ChkUseAutoStock.AutoSize = True
+        Me.ChkUseAutoStock.Location = New System.Drawing.Point(110, 212)
+        Me.ChkUseAutoStock.Text = "采购、销售自动更新库存(&K)"
+        Me.ChkUseAutoStock.UseVisualStyleBackColor = True
+        Me.ChkUseAutoStock.TabIndex = 20
+        Me.ChkUseAutoStock.Name = "ChkUseAutoStock"
+        '
         'LblLogo
         '
         Me.LblLogo.AutoSize = True
@@ -228,6 +238,7 @@ Partial Class FrmCorpInf
         Me.Controls.Add(Me.TxtCorpAccount)
         Me.Controls.Add(Me.LblCorpOtherAccount)
         Me.Controls.Add(Me.TxtCorpOtherAccount)
+        Me.Controls.Add(Me.ChkUseAutoStock)
         Me.Controls.Add(Me.LblLogo)
         Me.Controls.Add(Me.PictureLogo)
         Me.Controls.Add(Me.BtnSelectLogo)
@@ -261,6 +272,7 @@ Partial Class FrmCorpInf
     Friend WithEvents TxtCorpAccount As System.Windows.Forms.TextBox
     Friend WithEvents LblCorpOtherAccount As System.Windows.Forms.Label
     Friend WithEvents TxtCorpOtherAccount As System.Windows.Forms.TextBox
+    Friend WithEvents ChkUseAutoStock As System.Windows.Forms.CheckBox
     Friend WithEvents LblLogo As System.Windows.Forms.Label
     Friend WithEvents PictureLogo As System.Windows.Forms.PictureBox
     Friend WithEvents BtnSelectLogo As System.Windows.Forms.Button

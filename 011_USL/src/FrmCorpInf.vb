@@ -1,7 +1,7 @@
 Imports MELSALIN
 Imports MELSALIN.Common
 ''' <summary>
-''' 单位信息设置: Parameter 表中打印单据 (RptWareInOut、RptMoneyInOut) 所用的单位名称、电话、传真、地址、帐号和 Logo。
+''' 单位信息设置: Parameter 表中打印单据 (RptWareInOut、RptMoneyInOut) 所用的单位名称、电话、传真、地址、帐号和 Logo，以及采购、销售和退货保存时是否自动更新库存 (UseAutoStock)。
 ''' </summary>
 Public Class FrmCorpInf
     Dim MyBllParameter As New BLL.Parameter
@@ -18,6 +18,7 @@ Public Class FrmCorpInf
                 TxtCorpOpenAccountBank.Text = .CorpOpenAccountBank.Trim
                 TxtCorpAccount.Text = .CorpAccount.Trim
                 TxtCorpOtherAccount.Text = .CorpOtherAccount.Trim
+                ChkUseAutoStock.Checked = .UseAutoStock
                 LogoBytes = .Logo
             End With
             PictureLogo.Image = ConvertObject.GetImage(LogoBytes)
@@ -55,6 +56,7 @@ Public Class FrmCorpInf
                 .CorpOpenAccountBank = TxtCorpOpenAccountBank.Text.Trim
                 .CorpAccount = TxtCorpAccount.Text.Trim
                 .CorpOtherAccount = TxtCorpOtherAccount.Text.Trim
+                .UseAutoStock = ChkUseAutoStock.Checked
                 .Logo = LogoBytes
             End With
             MyBllParameter.Update(MyModel)

@@ -12,17 +12,23 @@ Public Class DocumentEntryTests
     Public Sub Purchase_NewSupplierAndLines_SavesMoneyNumbersStockAndPrints()
         Dim a As String = NewWare("采购甲", 2.5D), b As String = NewWare("采购乙", 10D)
         Dim orderID As String = "", payType As String = "现金" & Now.Ticks, printed As New List(Of String)
-        SetAutoStock(True)
         Dim ui As New UiRunner
         Try
             ui.Run(Sub(r)
+                       '单位信息设置: 勾选"采购、销售自动更新库存"并保存
+                       Dim corp As New USL.FrmCorpInf
+                       corp.Show()
+                       UiRunner.Find(Of CheckBox)(corp, "ChkUseAutoStock").Checked = True
+                       UiRunner.Find(Of Button)(corp, "BtnSave").PerformClick()
                        Dim frm As USL.FrmWareIn = OpenFromMenu(Of USL.FrmWareIn)("进货单IToolStripMenuItem")
                        orderID = UiRunner.Find(Of TextBox)(frm, "TxtEventID").Text
                        PressButton(UiRunner.Find(Of Control)(frm, "CboProvide"), "新建")
                        UiRunner.Find(Of TextBox)(frm, "TxtName").Text = "新供应商" & Now.Ticks
                        AddFromList(frm, a)
-                       AddByCode(frm, b)
+                       AddFromList(frm, a)
                        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare")
+                       Assert.Equal("5.00", grid(1, 8))
+                       AddByCode(frm, b)
                        EditCell(grid, 1, 6, "4")
                        Assert.Equal("10.00", grid(1, 8))
                        Assert.Equal("20.00", UiRunner.Find(Of TextBox)(frm, "TxtShouldMoney").Text)
@@ -38,7 +44,7 @@ Public Class DocumentEntryTests
             SetAutoStock(False)
         End Try
 
-        Assert.Equal(New String() {"成功", "成功"}, ui.Captions.ToArray()) '新建结算方式，保存单据
+        Assert.Equal(New String() {"成功", "成功", "成功"}, ui.Captions.ToArray()) '单位信息设置，新建结算方式，保存单据
         Dim head As Model.WareIn = New BLL.WareIn().GetModel(orderID)
         Assert.Equal(5D, New BLL.Provide().GetModel(head.ProvideID).ShouldPay)
         Assert.Equal(2, New BLL.WareInDetail().GetList("OrderID='" & orderID & "'").Tables(0).Rows.Count)
@@ -68,7 +74,9 @@ Public Class DocumentEntryTests
                    UiRunner.Find(Of Control)(frm, "CboCustomer").Text = New BLL.Customer().GetModel(customer).CustomerName
                    AddByCode(frm, a)
                    AddByCode(frm, a)
-                   EditCell(UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare"), 1, 7, "9")
+                   Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare")
+                   Assert.Equal("16.00", grid(1, 8))
+                   EditCell(grid, 1, 7, "9")
                    Assert.Equal("18.00", UiRunner.Find(Of TextBox)(frm, "TxtShouldMoney").Text)
                    UiRunner.Find(Of TextBox)(frm, "TxtFactMoney").Text = "6"
                    UiRunner.Find(Of CheckBox)(frm, "ChkPrintWareOut").Checked = True
@@ -105,7 +113,10 @@ Public Class DocumentEntryTests
                    Assert.Equal("", UiRunner.Find(Of Label)(frm, "LblShouldPayMoney").Text)
                    UiRunner.Find(Of Control)(frm, "CboProvide").Text = New BLL.Provide().GetModel(supplier).ProvideName
                    AddFromList(frm, a)
-                   EditCell(UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare"), 1, 6, "3")
+                   AddFromList(frm, a)
+                   Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare")
+                   Assert.Equal("10.00", grid(1, 8))
+                   EditCell(grid, 1, 6, "3")
                    UiRunner.Find(Of TextBox)(frm, "TxtFactMoney").Text = "5"
                    UiRunner.Find(Of CheckBox)(frm, "ChkPrintWareIn").Checked = True
                    UiRunner.Find(Of CheckBox)(frm, "ChkPrintPayMoney").Checked = True
@@ -141,7 +152,10 @@ Public Class DocumentEntryTests
                    lookup.Text = New BLL.Customer().GetModel(customer).CustomerName
                    Assert.Equal("50.00", UiRunner.Find(Of Label)(frm, "LblShouldPayMoney").Text)
                    AddByCode(frm, a)
-                   EditCell(UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare"), 1, 8, "10")
+                   AddByCode(frm, a)
+                   Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare")
+                   Assert.Equal("8.00", grid(1, 8))
+                   EditCell(grid, 1, 8, "10")
                    Assert.Equal("10.00", UiRunner.Find(Of TextBox)(frm, "TxtShouldMoney").Text)
                    UiRunner.Find(Of TextBox)(frm, "TxtFactMoney").Text = "4"
                    UiRunner.Find(Of CheckBox)(frm, "ChkPrintWareIn").Checked = True
