@@ -57,7 +57,7 @@ namespace MELSALIN.BLL
         public DataSet GetDataSet(MELSALIN.Model.Users MdlUser)
         {
 
-            return dal.GetDataSet(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            return dal.GetDataSet(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
         }
         public DataSet GetDataSetMoneyInType(string ShopID)
         {
@@ -65,19 +65,19 @@ namespace MELSALIN.BLL
         }
         public IList<MELSALIN.Model.FinanceCommonMoneyIn> GetList(string ShopID, bool WhetherSettle)
         {
-            string strWhere = string.Format("ShopID = '{0}' and WhetherSettle = {1}", ShopID, WhetherSettle ? "1" : "0");
+            string strWhere = string.Format("ShopID = '{0}' and WhetherSettle = {1}", SqlText.Escape(ShopID), WhetherSettle ? "1" : "0");
             return dal.GetList(strWhere);
         }
 
         public IList<MELSALIN.Model.FinanceCommonMoneyIn> GetList(string ShopID, DateTime MoneyDate)
         {
-            string strWhere = string.Format("ShopID = '{0}' and MoneyDate = '{1}'", ShopID, MoneyDate.ToString("yyyy-MM-dd"));
+            string strWhere = string.Format("ShopID = '{0}' and MoneyDate = '{1}'", SqlText.Escape(ShopID), MoneyDate.ToString("yyyy-MM-dd"));
             return dal.GetList(strWhere);
         }
 
         public IList<MELSALIN.Model.FinanceCommonMoneyIn> GetList(string ShopID, DateTime SmallMoneyDate, DateTime LargeMoneyDate)
         {
-            string strWhere = string.Format("ShopID = '{0}' and MoneyDate >= '{1}' and MoneyDate <= '{2}'", ShopID, SmallMoneyDate.ToString("yyyy-MM-dd"), LargeMoneyDate.ToString("yyyy-MM-dd"));
+            string strWhere = string.Format("ShopID = '{0}' and MoneyDate >= '{1}' and MoneyDate <= '{2}'", SqlText.Escape(ShopID), SmallMoneyDate.ToString("yyyy-MM-dd"), LargeMoneyDate.ToString("yyyy-MM-dd"));
             return dal.GetList(strWhere);
         }
 
@@ -97,7 +97,7 @@ namespace MELSALIN.BLL
         public IList<MELSALIN.Model.FinanceCommonMoneyIn> GetList(MELSALIN.Model.Users MdlUser)
         {
 
-            IList<MELSALIN.Model.FinanceCommonMoneyIn> list = dal.GetList(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            IList<MELSALIN.Model.FinanceCommonMoneyIn> list = dal.GetList(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
             return list;
         }
 
