@@ -58,12 +58,12 @@ namespace MELSALIN.BLL
         /// <returns></returns>
         public bool Exists(string OrderID,bool WhetherOrderID)
         {
-            // In the true case the value is matched against ServiceID, and any matching row
-            // counts; the false case looks the value up as a FinanceID.
+            // In the true case the value is matched against OrderID, and any matching row
+            // counts; the false case looks the value up as a ServiceID.
             if (WhetherOrderID)
             {
                 DataSet ds = dal.GetDataSet(string.Format(
-                    "ServiceID = '{0}'", SqlText(OrderID)));
+                    "OrderID = '{0}'", SqlText(OrderID)));
                 if (ds.Tables[0].Rows.Count >= 1)
                     return true;
                 else
@@ -71,7 +71,8 @@ namespace MELSALIN.BLL
             }
             else
             {
-                return dal.Exists(OrderID);
+                return dal.GetDataSet(string.Format(
+                    "ServiceID = '{0}'", SqlText(OrderID))).Tables[0].Rows.Count >= 1;
             }
         }
 
