@@ -108,11 +108,11 @@ namespace MELSALIN.BLL
         public MELSALIN.Model.Remind GetModel(string ServiceID,int RemindTypeID)
         {
             // Despite the parameter name, the value is matched against the OrderID column. The
-            // first row in the order the data layer returns is taken.
+            // last row in the order the data layer returns is taken.
             IList<MELSALIN.Model.Remind> lstRemind = dal.GetList(string.Format(
                 "OrderID ='{0}' And RemindTypeID = {1}", SqlText(ServiceID), RemindTypeID.ToString()));
             if (lstRemind.Count > 0)
-                return lstRemind[0];
+                return lstRemind[lstRemind.Count - 1];//最新记录
             else
                 return null;//无提醒
         }
