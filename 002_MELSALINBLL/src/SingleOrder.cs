@@ -32,8 +32,12 @@ namespace MELSALIN.BLL
             string tem_orderid2 = "";
             do
             {
-                // The id is DX + shop + date + a two-digit sequence; past 99 the sequence wraps
+                // The id is DX + shop + date + a two-digit sequence; the sequence stops at 99
                 // because Right keeps only the last two digits.
+                if (i >= 100)
+                {
+                    throw new InvalidOperationException("当日订单号已用完");
+                }
                 i = i + 1;
                 tem_orderid2 = string.Format("DX{0}{1}{2}",
                 ShopID, tem_orderid,
