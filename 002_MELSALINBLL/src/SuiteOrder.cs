@@ -48,8 +48,9 @@ namespace MELSALIN.BLL
                 // exist.
                 MyIndex += 1;
                 // Example: shop "A1", day part "20240105", index 3 gives "TXA12024010503".
-                // Strings.Right keeps two digits, so index 100 wraps to "00" and the numbers start
-                // repeating.
+                // Strings.Right keeps two digits, so no index above 99 is tried.
+                if (MyIndex > 99)
+                    throw new InvalidOperationException("No free order number left for this shop today.");
                 MyNewID = string.Format("TX{0}{1}{2}",ShopID,MyRq,Strings.Right("00" + MyIndex.ToString(),2)).ToUpper();
             }while(dal.Exists(MyNewID));
             return MyNewID;
