@@ -36,7 +36,12 @@ namespace MELSALIN.BLL
         /// <returns></returns>
         public int GetMaxIndex(string OrderID)
         {
-            return dal.GetDataSet("OrderID='" + EscapeSql(OrderID) + "'").Tables[0].Rows.Count + 1;
+            int index = dal.GetDataSet("OrderID='" + EscapeSql(OrderID) + "'").Tables[0].Rows.Count + 1;
+            while (dal.Exists("TD" + OrderID.Substring(2) + index.ToString()))
+            {
+                index++;
+            }
+            return index;
         }
 
 
