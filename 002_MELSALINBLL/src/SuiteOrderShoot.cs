@@ -33,8 +33,11 @@ namespace MELSALIN.BLL
         public int GetMaxIndex(string OrderID)
         {
             // The next index is the number of existing rows for this order plus one, so the first
-            // shoot for an order gets 1.
-            return dal.GetDataSet("OrderID='" + SqlText.Escape(OrderID) + "'").Tables[0].Rows.Count + 1;
+            // shoot for an order gets 1; an index whose ID is still in use is skipped.
+            int index = dal.GetDataSet("OrderID='" + SqlText.Escape(OrderID) + "'").Tables[0].Rows.Count + 1;
+            while (dal.Exists("PZ" + OrderID.Substring(2) + index.ToString()))
+                index++;
+            return index;
         }
         #endregion
 
