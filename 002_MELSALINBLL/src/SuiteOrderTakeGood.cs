@@ -27,7 +27,10 @@ namespace MELSALIN.BLL
 
         public int GetMaxIndex(string OrderID)
         {
-            return dal.GetDataSet("OrderID='" + SqlSafe(OrderID) + "'").Tables[0].Rows.Count + 1;
+            int index = dal.GetDataSet("OrderID='" + SqlSafe(OrderID) + "'").Tables[0].Rows.Count + 1;
+            while (dal.Exists("QZ" + OrderID.Substring(2) + index.ToString()))
+                index++;
+            return index;
         }
 
         public bool Exists(string ServiceID)
