@@ -103,9 +103,8 @@ namespace MELSALIN.BLL
         /// <returns></returns>
         public IList<MELSALIN.Model.UserPurview> GetAllList()
         {
-            // Passes "" as a user ID, so this filters on an empty user ID instead of returning all
-            // rows.
-            return GetList("");
+            // Passes "" as the filter clause, so this returns all rows.
+            return dal.GetList("");
         }
 
 
