@@ -122,7 +122,7 @@ namespace MELSALIN.BLL
             }
             if (!WhetherShopID)
             {
-                return dal.GetList(ShopID);
+                return dal.GetList("");
             }
             return dal.GetList(string.Format("ShopID = '{0}'", SqlEscape(_ShopID)));
 		}
