@@ -35,9 +35,11 @@ namespace MELSALIN.BLL
             do
             {
                 // The sequence starts at 1 and is padded to two digits, e.g. RK + shop + date +
-                // 01. Right keeps only the last two digits, so from 100 onward the values wrap
-                // (100 gives 00) and can collide with existing ids.
+                // 01. Right keeps only the last two digits, so at most 99 ids exist per shop
+                // and day.
                 i = i + 1;
+                if (i > 99)
+                    throw new InvalidOperationException("No free order number is left for this shop today.");
                 tem_orderid2 = string.Format("RK{0}{1}{2}",
                     ShopID, tem_orderid,
                     Microsoft.VisualBasic.Strings.Right("00" + i.ToString(), 2)
