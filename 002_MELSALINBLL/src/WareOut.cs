@@ -38,6 +38,10 @@ namespace MELSALIN.BLL
                 // Counts up from 1 and stops at the first free number, for example CK + store ID +
                 // date + 01, then 02.
                 ++MaxID;
+                if (MaxID > 100)
+                {
+                    throw new InvalidOperationException("No free outgoing order number is left for this shop today.");
+                }
                 // Strings.Right keeps two digits, so from 100 onward the number wraps, and a day
                 // can have at most 99 distinct numbers. The result is upper-cased.
                 RIDParams = string.Format("CK{0}{1}{2}", ShopID, strid, Strings.Right("00" + MaxID.ToString(), 2)).ToUpper();
