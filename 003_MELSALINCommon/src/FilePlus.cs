@@ -134,6 +134,17 @@ namespace MELSALIN.Common
                 Interaction.MsgBox("应用程序打开错误！", MsgBoxStyle.Critical, "错误");
                 return;
             }
+            // Waits until the new process is idle, so its main window exists before the search.
+            try
+            {
+                Process.GetProcessById(id_ParentForm).WaitForInputIdle();
+            }
+            catch (InvalidOperationException)
+            {
+            }
+            catch (ArgumentException)
+            {
+            }
             int subForm = InstanceToWnd(id_ParentForm);
             // Moves the found window into ParentForm. If no window was found, subForm is 0.
             SetParent(subForm, ParentForm.Handle.ToInt32());
