@@ -123,10 +123,9 @@ namespace MELSALIN.Common
             foreach (IPAddress ip in ips)
             {
                 string adder = ip.ToString();
-                // This matches any address that starts with a digit. IPv4 addresses always match,
-                // and IPv6 addresses match only when their first group starts with a digit. The
+                // Only IPv4 addresses are considered, and they always start with a digit. The
                 // first match in the resolver's list wins.
-                if (Regex.Match(adder, "^[0-9]+", RegexOptions.IgnoreCase).Success)
+                if (ip.AddressFamily == System.Net.Sockets.AddressFamily.InterNetwork && Regex.Match(adder, "^[0-9]+", RegexOptions.IgnoreCase).Success)
                 {
                     return adder;
                 }
