@@ -29,13 +29,13 @@ namespace MELSALIN.Common
         /// <param name="strvalue"></param>
         public static void SetConfigString(string key, string strvalue)
         {
-            string xmlXpath = "/configuration/appSettings/add[@key=?]";
+            string xmlXpath = "/configuration/appSettings/add[@key='?']";
             //获得XML文件 
             XmlDocument doc = new XmlDocument();
             // With no resolver, any DTD or external entity the file references is not fetched.
             doc.XmlResolver = null;
             //获取路径 
-            doc.Load(HttpContext.Current.Server.MapPath("Web.Config"));
+            doc.Load(HttpContext.Current.Server.MapPath("~/Web.Config"));
 
             // The key text is pasted into the XPath as is.
             XmlNode xn = doc.SelectSingleNode(xmlXpath.Replace("?", key));
@@ -47,7 +47,7 @@ namespace MELSALIN.Common
             xn.Attributes["value"].InnerText = strvalue;
             // This rewrites Web.Config on disk, and ASP.NET restarts the application when that
             // file changes.
-            doc.Save(HttpContext.Current.Server.MapPath("Web.Config"));
+            doc.Save(HttpContext.Current.Server.MapPath("~/Web.Config"));
         }
 
         /// <summary>
