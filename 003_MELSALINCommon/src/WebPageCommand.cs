@@ -31,9 +31,7 @@ namespace MELSALIN.Common
             sb.Append("}");
             sb.Append("catch(e) {;}");
             sb.Append("</script>");
-            // Every method here registers under the same type and key "message", so only the first
-            // of them registered on a page is emitted per request.
-            page.ClientScript.RegisterStartupScript(page.GetType(), "message", sb.ToString());
+            page.ClientScript.RegisterStartupScript(page.GetType(), "noPageHeaderAndFooter", sb.ToString());
         }
 
         /// <summary>
@@ -50,7 +48,7 @@ namespace MELSALIN.Common
             sb.Append("    WebBrowser.execwb(8,1);");
             sb.Append("    WebBrowser.execwb(7,1);");
             sb.Append("</script>");
-            page.ClientScript.RegisterStartupScript(page.GetType(), "message", sb.ToString());
+            page.ClientScript.RegisterStartupScript(page.GetType(), "printPurview", sb.ToString());
         }
 
         /// <summary>
@@ -64,6 +62,8 @@ namespace MELSALIN.Common
             sb.Append("<script language='javascript' defer>");
             sb.Append("    document.all.WebBrowser.ExecWB(45,1)");
             sb.Append("</script>");
+            // CloseWindow and FullScreenOpen share the type and key "message", so only the first
+            // of those two registered on a page is emitted per request.
             page.ClientScript.RegisterStartupScript(page.GetType(), "message", sb.ToString());
         }
 
