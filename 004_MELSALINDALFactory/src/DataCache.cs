@@ -26,20 +26,26 @@ namespace MELSALIN.DALFactory
         {
             // A repeated key replaces the stored value rather than throwing, so SetCache works
             // both to add and to overwrite.
-            if (!ht.Contains(CacheKey))
+            lock (ht.SyncRoot)
             {
-                ht.Add(CacheKey, Value);
-            }
-            else
-            {
-                ht[CacheKey] = Value; 
+                if (!ht.Contains(CacheKey))
+                {
+                    ht.Add(CacheKey, Value);
+                }
+                else
+                {
+                    ht[CacheKey] = Value; 
+                }
             }
 
         }
 
         public static void ClearCache()
         {
-            ht.Clear();
+            lock (ht.SyncRoot)
+            {
+                ht.Clear();
+            }
         }
     }
 }
