@@ -70,10 +70,9 @@ namespace MELSALIN.BLL
             string strID = "";
             do
             {
-                // Right(..., 2) keeps only two digits, so after 99 the counter wraps to "00",
-                // "01", ... and the loop never ends once all 100 numbers of the day exist.
+                // The counter is padded to at least two digits and grows past 99 when needed.
                 MyStackPos += 1;
-                strID = StrBillID + Microsoft.VisualBasic.Strings.Right("0" + MyStackPos.ToString(), 2);
+                strID = StrBillID + MyStackPos.ToString("00");
             }
             while (dal.ExistsBillID(strID));
             return strID;
