@@ -56,9 +56,8 @@ namespace MELSALIN.BLL
             do
             {
                 i++;
-                // Right(..., 2) keeps only two digits, so after 99 the counter wraps to 00 (for
-                // 100) and then repeats 01 while those numbers exist.
-                OrderID = BillSign + Microsoft.VisualBasic.Strings.Right("0" + i.ToString(), 2);
+                // The counter has at least two digits, so after 99 it continues with 100.
+                OrderID = BillSign + i.ToString("00");
             } while (dal.ExistsBillID(OrderID));
             return OrderID;
         }
