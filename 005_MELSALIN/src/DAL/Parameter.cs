@@ -226,7 +226,7 @@ namespace MELSALIN.DAL
             SqlParameter[] parameters = {
 					new SqlParameter("@tbname", SqlDbType.VarChar,500),
 					new SqlParameter("@fdname", SqlDbType.VarChar,100),
-					new SqlParameter("@fname", SqlDbType.VarChar,30),
+					new SqlParameter("@fname", SqlDbType.VarChar),
 					new SqlParameter("@tj", SqlDbType.VarChar,100),
 					new SqlParameter("@isout", SqlDbType.Bit,1)};
             // The table name includes the YSYF database, so this only works against a database of
@@ -308,7 +308,7 @@ namespace MELSALIN.DAL
             SqlParameter[] parameters = {
 					new SqlParameter("@tbname", SqlDbType.VarChar,500),
 					new SqlParameter("@fdname", SqlDbType.VarChar,100),
-					new SqlParameter("@fname", SqlDbType.VarChar,30),
+					new SqlParameter("@fname", SqlDbType.VarChar),
 					new SqlParameter("@tj", SqlDbType.VarChar,100),
 					new SqlParameter("@isout", SqlDbType.Bit,1)};
             parameters[0].Value = "YSYF..Parameter";//要操作的表名

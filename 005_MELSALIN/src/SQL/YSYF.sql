@@ -187,7 +187,7 @@ GO
 CREATE PROCEDURE [dbo].[p_binaryIO]
 	@tbname varchar(500),
 	@fdname varchar(100),
-	@fname varchar(30),
+	@fname varchar(500),
 	@tj varchar(100) = '',
 	@isout bit = 0
 AS
