@@ -47,7 +47,7 @@ namespace MELSALIN.DAL
             if (!DbHelperSQL.Exists(strSql.ToString()))
             {
                 strSql = new StringBuilder();        
-                strSql.AppendLine("CREATE FUNCTION [dbo].[GetWarePrice](@UniteField varchar(50))");
+                strSql.AppendLine("CREATE FUNCTION [dbo].[GetWarePrice](@UniteField varchar(500))");
                 strSql.AppendLine("RETURNS money  AS ");
                 strSql.AppendLine("BEGIN ");
                 strSql.AppendLine("	Declare @ReturnValue Money");
