@@ -167,16 +167,20 @@ namespace MELSALIN.SQLServerDAL
         /// <param name="ShopID">门店ID</param>
         public decimal Settle(string ShopID) 
         {
-            decimal thisMoney = GetThisMoney(ShopID);
+            decimal thisMoney = 0;
             StringBuilder strSql = new StringBuilder();
             strSql.Append("update FinanceMainMoneyOut set ");
             strSql.Append(" WhetherSettle = 1");
-            strSql.Append(" Where ShopID = @ShopID");
+            strSql.Append(" output deleted.MoneyValue");
+            strSql.Append(" Where ShopID = @ShopID And WhetherSettle = 0");
             SqlParameter[] parameters = {
 					new SqlParameter("@ShopID", SqlDbType.VarChar,50)			};
             parameters[0].Value = ShopID;
 
-            DbHelperSQL.ExecuteSql(strSql.ToString(), parameters);
+            foreach (DataRow row in DbHelperSQL.Query(strSql.ToString(), parameters).Tables[0].Rows)
+            {
+                thisMoney += ConvertObject.GetDecimal(row[0]);
+            }
             return thisMoney;
         }
 
