@@ -27,7 +27,7 @@ namespace MELSALIN.SQLServerDAL
             strSql.Append("select count(1) from FinanceMoneyInType");
             strSql.Append(" where TypeID=@TypeID ");
             SqlParameter[] parameters = {
-					new SqlParameter("@TypeID", SqlDbType.Char,10)			};
+					new SqlParameter("@TypeID", SqlDbType.Char,17)			};
             parameters[0].Value = TypeID;
 
             return DbHelperSQL.Exists(strSql.ToString(), parameters);
@@ -86,7 +86,7 @@ namespace MELSALIN.SQLServerDAL
             strSql.Append("delete FinanceMoneyInType ");
             strSql.Append(" where TypeID=@TypeID ");
             SqlParameter[] parameters = {
-					new SqlParameter("@TypeID", SqlDbType.Char,10)			};
+					new SqlParameter("@TypeID", SqlDbType.Char,17)			};
             parameters[0].Value = TypeID;
 
             DbHelperSQL.ExecuteSql(strSql.ToString(), parameters);
