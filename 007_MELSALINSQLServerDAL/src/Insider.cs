@@ -40,6 +40,10 @@ namespace MELSALIN.SQLServerDAL
                 try
                 {
                     string MaxID = ds.Tables[0].Rows[0][0].ToString().Trim();
+                    if (MaxID.StartsWith(InsiderStart))
+                    {
+                        MaxID = MaxID.Substring(InsiderStart.Length);
+                    }
                     //存放的格式"V"+"000000"
                     int j = MaxID.Length;
                     MaxInsiderID = ( long.Parse(MaxID) + 1).ToString();
