@@ -26,7 +26,7 @@ namespace MELSALIN.SQLServerDAL
 			strSql.Append("select count(1) from SurveyForComeinResult");
 			strSql.Append(" where ID=@ID ");
 			SqlParameter[] parameters = {
-					new SqlParameter("@ID", SqlDbType.Char,10)			};
+					new SqlParameter("@ID", SqlDbType.Char,17)			};
 			parameters[0].Value = ID;
 
 			return DbHelperSQL.Exists(strSql.ToString(),parameters);
@@ -94,7 +94,7 @@ namespace MELSALIN.SQLServerDAL
 			strSql.Append("delete SurveyForComeinResult ");
 			strSql.Append(" where ID=@ID ");
 			SqlParameter[] parameters = {
-					new SqlParameter("@ID", SqlDbType.Char,10)			};
+					new SqlParameter("@ID", SqlDbType.Char,17)			};
 			parameters[0].Value = ID;
 
 			DbHelperSQL.ExecuteSql(strSql.ToString(),parameters);
