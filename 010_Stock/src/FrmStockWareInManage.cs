@@ -72,21 +72,21 @@ namespace Stock
             this.txtCheckMan.Text.Trim(),                               //交验人
             this.DateDealSmall.Checked ?DateDealSmall.Value.ToString("yyyy-MM-dd"):"",//制单日期
             this.DateDealLarge.Checked ?DateDealLarge.Value.ToString("yyyy-MM-dd"):""};
+            frmLoading = new FrmLoading();
+            frmLoading.ShowProgressBar = true;
+            frmLoading.progressBar1.Value = 0;
+            frmLoading.Show();
+            frmLoading.Refresh();
             backgroundWorker1.RunWorkerAsync(str);
 
         }
 
         private void backgroundWorker1_DoWork(object sender, DoWorkEventArgs e)
         {
-            frmLoading = new FrmLoading();
-            frmLoading.ShowProgressBar = true;
-            frmLoading.progressBar1.Value = 0;
-            frmLoading.Show();
-            frmLoading.Refresh();
             StringBuilder sbRow = new StringBuilder();
             IList<MELSALIN.Model.StockWareIn> listStockWareIn = MyBllStockWareIn.GetList((string[])e.Argument);
             // With no documents found, Maximum is 0 and the loop does not run.
-            frmLoading.progressBar1.Maximum = listStockWareIn.Count;
+            frmLoading.Invoke((MethodInvoker)delegate { frmLoading.progressBar1.Maximum = listStockWareIn.Count; });
             foreach (MELSALIN.Model.StockWareIn ModTab in listStockWareIn)
             {
                 sbRow = new StringBuilder();
@@ -104,13 +104,13 @@ namespace Stock
                 sbRow.Append("\t" + ModTab.Remark);
 
                 MyFindRows.Add(sbRow.ToString());
-                frmLoading.progressBar1.Value += 1;
+                frmLoading.Invoke((MethodInvoker)delegate { frmLoading.progressBar1.Value += 1; });
             }
-            frmLoading.Close();
         }
 
         private void backgroundWorker1_RunWorkerCompleted(object sender, RunWorkerCompletedEventArgs e)
         {
+            frmLoading.Close();
             // MyFindRows is filled by DoWork and read only here, after the worker has finished.
             foreach (string s in MyFindRows)
             {
