@@ -68,7 +68,7 @@ namespace MELSALIN.BLL
 
         public IList<MELSALIN.Model.DeductSetupMakeOrderAmount> GetList(MELSALIN.Model.Users MdlUsers)
         {
-            IList<MELSALIN.Model.DeductSetupMakeOrderAmount> list = dal.GetList(string.Format("ShopID = '{0}'", MdlUsers.ShopID));
+            IList<MELSALIN.Model.DeductSetupMakeOrderAmount> list = dal.GetList(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUsers.ShopID)));
             return list;
         }
 

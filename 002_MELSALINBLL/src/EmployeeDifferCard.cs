@@ -156,7 +156,7 @@ namespace MELSALIN.BLL
         /// </summary>
         public DataSet GetDataSet(MELSALIN.Model.Users MdlUser)
         {
-            return dal.GetDataSet(string.Format("ShopID ='{0}'", MdlUser.ShopID));
+            return dal.GetDataSet(string.Format("ShopID ='{0}'", SqlEscape(MdlUser.ShopID)));
         }
         /// <summary>
         /// 获得数据列表
@@ -177,7 +177,7 @@ namespace MELSALIN.BLL
         /// </summary>
         public IList<MELSALIN.Model.EmployeeDifferCard> GetList(MELSALIN.Model.Users MdlUser)
         {
-            return dal.GetList(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            return dal.GetList(string.Format("ShopID = '{0}'", SqlEscape(MdlUser.ShopID)));
         }
 		/// <summary>
 		/// 获得数据列表

@@ -75,7 +75,7 @@ namespace MELSALIN.BLL
         /// </summary>
         public DataSet GetDataSet(MELSALIN.Model.Users MdlUser)
         {
-            return dal.GetDataSet(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            return dal.GetDataSet(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
         }
         /// <summary>
         /// 获得数据列表
@@ -96,7 +96,7 @@ namespace MELSALIN.BLL
         /// </summary>
         public IList<MELSALIN.Model.FinanceMoneyInType> GetList(MELSALIN.Model.Users MdlUser)
         {
-            return dal.GetList(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            return dal.GetList(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
         }
         /// <summary>
         /// 获得数据列表

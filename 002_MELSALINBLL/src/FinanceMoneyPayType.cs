@@ -56,7 +56,7 @@ namespace MELSALIN.BLL
         public DataSet GetDataSet(MELSALIN.Model.Users MdlUser)
         {
 
-            return dal.GetDataSet(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            return dal.GetDataSet(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
         }
 
 
@@ -76,7 +76,7 @@ namespace MELSALIN.BLL
         public IList<MELSALIN.Model.FinanceMoneyPayType> GetList(MELSALIN.Model.Users MdlUser)
         {
 
-            IList<MELSALIN.Model.FinanceMoneyPayType> list = dal.GetList(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            IList<MELSALIN.Model.FinanceMoneyPayType> list = dal.GetList(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
             return list;
         }
 

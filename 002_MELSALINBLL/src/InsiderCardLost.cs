@@ -60,7 +60,7 @@ namespace MELSALIN.BLL
         public DataSet GetDataSet(MELSALIN.Model.Users MdlUser)
         {
 
-            return dal.GetDataSet(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            return dal.GetDataSet(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
         }
 
 
@@ -80,7 +80,7 @@ namespace MELSALIN.BLL
         public IList<MELSALIN.Model.InsiderCardLost> GetList(MELSALIN.Model.Users MdlUser)
         {
 
-            IList<MELSALIN.Model.InsiderCardLost> list = dal.GetList(string.Format("ShopID = '{0}'", MdlUser.ShopID));
+            IList<MELSALIN.Model.InsiderCardLost> list = dal.GetList(string.Format("ShopID = '{0}'", SqlText.Escape(MdlUser.ShopID)));
             return list;
         }
 

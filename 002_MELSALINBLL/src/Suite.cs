@@ -82,7 +82,7 @@ namespace MELSALIN.BLL
                     ShopID = BllShop.GetModelHead().ShopID;
                 }
             }
-            IList<MELSALIN.Model.Suite> ModelList = dal.GetList(string.Format("ShopID = '{0}' And SuiteName ='{1}'", ShopID, SqlEscape(SuiteName)));
+            IList<MELSALIN.Model.Suite> ModelList = dal.GetList(string.Format("ShopID = '{0}' And SuiteName ='{1}'", SqlEscape(ShopID), SqlEscape(SuiteName)));
             if (ModelList.Count > 0)
             {
                 return ModelList[0];
@@ -113,7 +113,7 @@ namespace MELSALIN.BLL
                     ShopID = BllShop.GetModelHead().ShopID;
                 }
             }
-            return dal.GetDataSet(string.Format("ShopID = '{0}'", ShopID));
+            return dal.GetDataSet(string.Format("ShopID = '{0}'", SqlEscape(ShopID)));
         }
         /// <summary>
         /// 获取指定门店的未冻结或已冻结的所有套包数据列表
@@ -132,7 +132,7 @@ namespace MELSALIN.BLL
                     ShopID = BllShop.GetModelHead().ShopID;
                 }
             }
-            return dal.GetDataSet(string.Format("ShopID = '{0}' and WhetherFreeze = {1}", ShopID, WhetherFreeze ? "1" : "0"));
+            return dal.GetDataSet(string.Format("ShopID = '{0}' and WhetherFreeze = {1}", SqlEscape(ShopID), WhetherFreeze ? "1" : "0"));
         }
         /// <summary>
         /// 获取指定门店的所有套包数据列表
@@ -150,7 +150,7 @@ namespace MELSALIN.BLL
                     ShopID = BllShop.GetModelHead().ShopID;
                 }
             }
-            return dal.GetDataSet(string.Format("ShopID = '{0}'", ShopID));
+            return dal.GetDataSet(string.Format("ShopID = '{0}'", SqlEscape(ShopID)));
         }
         /// <summary>
         /// 获得数据列表
@@ -183,7 +183,7 @@ namespace MELSALIN.BLL
                     ShopID = BllShop.GetModelHead().ShopID;
                 }
             }
-            return dal.GetList(string.Format("ShopID = '{0}'", ShopID));
+            return dal.GetList(string.Format("ShopID = '{0}'", SqlEscape(ShopID)));
         }
         /// <summary>
         /// 获取指定门店的所有套包数据列表

@@ -77,9 +77,9 @@ namespace MELSALIN.BLL
         {
             string strWhere;
             if (NotOverOrder)
-                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}' And WhetherOver = 0)", MdlUser.ShopID);
+                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}' And WhetherOver = 0)", SqlSafe(MdlUser.ShopID));
             else
-                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}')", MdlUser.ShopID);
+                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}')", SqlSafe(MdlUser.ShopID));
             return dal.GetDataSet(strWhere);
         }
 
@@ -97,9 +97,9 @@ namespace MELSALIN.BLL
         {
             string strWhere;
             if (NotOverOrder)
-                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}' And WhetherOver = 0)", MdlUser.ShopID);
+                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}' And WhetherOver = 0)", SqlSafe(MdlUser.ShopID));
             else
-                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}')", MdlUser.ShopID);
+                strWhere = string.Format("OrderID In (Select OrderID From SuiteOrder where shopID = '{0}')", SqlSafe(MdlUser.ShopID));
 
             IList<MELSALIN.Model.SuiteOrderTakeGood> list = dal.GetList(strWhere);
             return list;
