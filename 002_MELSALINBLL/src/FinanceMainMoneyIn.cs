@@ -32,9 +32,12 @@ namespace MELSALIN.BLL
         }
         public int GetMaxIndex(string OrderID)
         {
-            // The index is the row count plus one, so deleting a row can cause a later id to
-            // repeat. The index is not padded, so its width grows from 9 to 10.
-            return dal.GetDataSet("OrderID='" + SqlText(OrderID) + "'").Tables[0].Rows.Count + 1;
+            // The index is the row count plus one, or the next free one after it when a row was
+            // deleted. The index is not padded, so its width grows from 9 to 10.
+            int index = dal.GetDataSet("OrderID='" + SqlText(OrderID) + "'").Tables[0].Rows.Count + 1;
+            while (dal.Exists("SF" + OrderID.Substring(2) + index.ToString()))
+                index++;
+            return index;
         }
         /// <summary>
         /// 转义查询条件中的单引号

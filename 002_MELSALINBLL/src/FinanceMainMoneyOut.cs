@@ -36,13 +36,16 @@ namespace MELSALIN.BLL
 
         /// <summary>
         /// Next index is the current row count for the order plus 1, so the first record gets 1;
-        /// after a deletion the count drops and an index can repeat.
+        /// after a deletion an index whose ID is still in use is skipped.
         /// </summary>
         public int GetMaxIndex(string OrderID)
         {
             // The order number is escaped before it goes into the condition.
             DataSet MyDataSet = dal.GetDataSet("OrderID='" + SqlText.Quote(OrderID) + "'");
-            return (MyDataSet.Tables[0].Rows.Count + 1);
+            int index = MyDataSet.Tables[0].Rows.Count + 1;
+            while (dal.Exists("TF" + OrderID.Substring(2) + index.ToString()))
+                index++;
+            return index;
         }
 
         /// <summary>
