@@ -118,18 +118,22 @@ namespace MELSALIN.SQLServerDAL
 
         public decimal Settle(string ShopID)
         {
-            decimal MoneyValue = GetThisMoney(ShopID);
+            decimal MoneyValue = 0;
 
 
             StringBuilder strSql=new StringBuilder();
             strSql.Append("update FinanceCommonMoneyOut set ");
             strSql.Append(" WhetherSettle = 1");
-            strSql.Append(" Where ShopID = @ShopID");
+            strSql.Append(" output deleted.MoneyValue");
+            strSql.Append(" Where ShopID = @ShopID And WhetherSettle = 0");
 			SqlParameter[] parameters = {
 					new SqlParameter("@ShopID", SqlDbType.VarChar,50)};
 			parameters[0].Value = ShopID;
 
-			DbHelperSQL.ExecuteSql(strSql.ToString(),parameters);
+			foreach (DataRow row in DbHelperSQL.Query(strSql.ToString(), parameters).Tables[0].Rows)
+			{
+				MoneyValue += ConvertObject.GetDecimal(row[0]);
+			}
 			return MoneyValue;
         }
 

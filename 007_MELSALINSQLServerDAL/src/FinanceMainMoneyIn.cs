@@ -161,17 +161,21 @@ namespace MELSALIN.SQLServerDAL
         /// </summary>
         public decimal Settle(string ShopID)
         {
-            decimal DerThismoneycount = GetThisMoney(ShopID); //执行统计现金功能;
+            decimal DerThismoneycount = 0;
 
             StringBuilder strSql = new StringBuilder();
             strSql.Append("update FinanceMainMoneyIn set ");
             strSql.Append(" WhetherSettle = 1");
-            strSql.Append(" Where ShopID = @ShopID");
+            strSql.Append(" output deleted.MoneyValue");
+            strSql.Append(" Where ShopID = @ShopID And WhetherSettle = 0");
             SqlParameter[] parameters = {
 					new SqlParameter("@ShopID", SqlDbType.VarChar,50)			
 			};
             parameters[0].Value = ShopID;
-            DbHelperSQL.ExecuteSql(strSql.ToString(), parameters);
+            foreach (DataRow row in DbHelperSQL.Query(strSql.ToString(), parameters).Tables[0].Rows)
+            {
+                DerThismoneycount += ConvertObject.GetDecimal(row[0]);
+            }
             return DerThismoneycount;
         }
         /// <summary>
