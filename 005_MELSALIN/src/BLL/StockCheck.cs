@@ -57,7 +57,7 @@ namespace MELSALIN.BLL
             do
             {
                 MyStackPos += 1;
-                strID = StrBillID + Microsoft.VisualBasic.Strings.Right("0" + MyStackPos.ToString(), 2);
+                strID = StrBillID + MyStackPos.ToString("00");
             }
             while (dal.ExistsBillID(strID));
             return strID;
