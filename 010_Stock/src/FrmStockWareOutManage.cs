@@ -64,20 +64,20 @@ namespace Stock
             this.txtMaterialMan.Text.Trim(),                               //经办人
             this.DateDealSmall.Checked ?DateDealSmall.Value.ToString("yyyy-MM-dd"):"",//生效日期
             this.DateDealLarge.Checked ?DateDealLarge.Value.ToString("yyyy-MM-dd"):""};
+            frmLoading = new FrmLoading();
+            frmLoading.ShowProgressBar = true;
+            frmLoading.progressBar1.Value = 0;
+            frmLoading.Show();
+            frmLoading.Refresh();
             backgroundWorker1.RunWorkerAsync(str);
 
         }
 
         private void backgroundWorker1_DoWork(object sender, DoWorkEventArgs e)
         {
-            frmLoading = new FrmLoading();
-            frmLoading.ShowProgressBar = true;
-            frmLoading.progressBar1.Value = 0;
-            frmLoading.Show();
-            frmLoading.Refresh();
             StringBuilder sbRow = new StringBuilder();
             IList<MELSALIN.Model.StockWareOut> listStockWareIn = MyBllStockWareOut.GetList((string[])e.Argument);
-            frmLoading.progressBar1.Maximum = listStockWareIn.Count;
+            frmLoading.Invoke((MethodInvoker)delegate { frmLoading.progressBar1.Maximum = listStockWareIn.Count; });
             foreach (MELSALIN.Model.StockWareOut ModTab in listStockWareIn)
             {
                 sbRow = new StringBuilder();
@@ -93,13 +93,13 @@ namespace Stock
                 sbRow.Append("\t" + ModTab.Remark);
 
                 MyFindRows.Add(sbRow.ToString());
-                frmLoading.progressBar1.Value += 1;
+                frmLoading.Invoke((MethodInvoker)delegate { frmLoading.progressBar1.Value += 1; });
             }
-            frmLoading.Close();
         }
 
         private void backgroundWorker1_RunWorkerCompleted(object sender, RunWorkerCompletedEventArgs e)
         {
+            frmLoading.Close();
             foreach (string s in MyFindRows)
             {
                 FlexGridBill.AddItem(s);
