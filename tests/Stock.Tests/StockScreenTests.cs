@@ -195,5 +195,33 @@ namespace Stock.Tests
                 Assert.NotEqual(outOfRange, inRange);
             }
         }
+
+        [Fact]
+        public void SlipNumbersGoOnPast99InADay()
+        {
+            MELSALIN.BLL.StockWareIn inBll = new MELSALIN.BLL.StockWareIn();
+            MELSALIN.BLL.StockWareOut outBll = new MELSALIN.BLL.StockWareOut();
+            MELSALIN.BLL.StockCheck checkBll = new MELSALIN.BLL.StockCheck();
+            string day = DateTime.Now.ToString("yyMMdd");
+            for (int i = 1; i <= 99; i++)
+            {
+                string n = day + i.ToString("00");
+                if (!inBll.ExistsBillID("SI" + n))
+                    new MELSALIN.DAL.StockWareIn().Add(new MELSALIN.Model.StockWareIn { OrderID = "SI" + n, BillID = "SI" + n,
+                        SourceBillName = "", SoruceBillID = "", ProduceDepartment = "", CheckDate = DateTime.Today, CheckMan = "",
+                        DealDate = DateTime.Today, DealMan = "", Remark = "" });
+                if (!outBll.ExistsBillID("SO" + n))
+                    new MELSALIN.DAL.StockWareOut().Add(new MELSALIN.Model.StockWareOut { OrderID = "SO" + n, BillID = "SO" + n,
+                        SourceBillName = "", SoruceBillID = "", MaterialDepartmentOut = "", MaterialDate = DateTime.Today,
+                        MaterialMan = "", SendMaterialMan = "", DealDate = DateTime.Today, DealMan = "", Remark = "" });
+                if (!checkBll.ExistsBillID("SP" + n))
+                    new MELSALIN.DAL.StockCheck().Add(new MELSALIN.Model.StockCheck { OrderID = "SP" + n, BillID = "SP" + n,
+                        CheckDate = DateTime.Today, CheckMan = "", DealDate = DateTime.Today, DealMan = "", Remark = "" });
+            }
+
+            Assert.Equal("SI" + day + "100", inBll.GetMaxBillId());
+            Assert.Equal("SO" + day + "100", outBll.GetMaxBillId());
+            Assert.Equal("SP" + day + "100", checkBll.GetMaxBillId());
+        }
     }
 }
