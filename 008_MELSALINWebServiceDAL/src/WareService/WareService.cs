@@ -267,6 +267,12 @@ namespace MELSALIN.WebServiceDAL.WareService {
             }
         }
         
+        /// <summary>
+        /// Each event below reports the end of one asynchronous call to the service. These are
+        /// field-like events, so each stays null until a handler is added and returns to null once
+        /// the last handler is removed. A handler added twice runs twice, so add handlers once per
+        /// proxy instance rather than before every call.
+        /// </summary>
         /// <remarks/>
         public event WareType_ExistsCompletedEventHandler WareType_ExistsCompleted;
         
@@ -381,6 +387,11 @@ namespace MELSALIN.WebServiceDAL.WareService {
         /// <remarks/>
         public event SuiteWare_GetListCompletedEventHandler SuiteWare_GetListCompleted;
         
+        /// <summary>
+        /// Each Stock operation, including the Ware variants and the allow-in and allow-out
+        /// data-set queries, has its own event, so a handler on one never receives another's
+        /// result.
+        /// </summary>
         /// <remarks/>
         public event Stock_ExistsCompletedEventHandler Stock_ExistsCompleted;
         
@@ -414,6 +425,10 @@ namespace MELSALIN.WebServiceDAL.WareService {
         /// <remarks/>
         public event Stock_GetListCompletedEventHandler Stock_GetListCompleted;
         
+        /// <summary>
+        /// Goods receipts and their line items (WareInDetail) raise separate events, so saving a
+        /// receipt and then its lines takes handlers on both.
+        /// </summary>
         /// <remarks/>
         public event WareIn_ExistsCompletedEventHandler WareIn_ExistsCompleted;
         
@@ -456,6 +471,9 @@ namespace MELSALIN.WebServiceDAL.WareService {
         /// <remarks/>
         public event WareInDetail_GetListCompletedEventHandler WareInDetail_GetListCompleted;
         
+        /// <summary>
+        /// Goods issues and their line items (WareOutDetail) follow the same split as receipts.
+        /// </summary>
         /// <remarks/>
         public event WareOut_ExistsCompletedEventHandler WareOut_ExistsCompleted;
         
@@ -561,6 +579,10 @@ namespace MELSALIN.WebServiceDAL.WareService {
         /// <remarks/>
         public event FixedAssets_GetListCompletedEventHandler FixedAssets_GetListCompleted;
         
+        /// <summary>
+        /// The WareAblum variants (ExistsWareAblum, DeleteWareAblum, GetModelWareAblum) each have
+        /// an event separate from the plain operation of the same kind.
+        /// </summary>
         /// <remarks/>
         public event WareAblum_ExistsCompletedEventHandler WareAblum_ExistsCompleted;
         
