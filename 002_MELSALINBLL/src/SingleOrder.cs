@@ -32,8 +32,8 @@ namespace MELSALIN.BLL
             string tem_orderid2 = "";
             do
             {
-                // The id is DX + shop + date + a two-digit sequence; the sequence stops at 99
-                // because Right keeps only the last two digits.
+                // The id is DX + shop + date + a two-digit sequence. Right keeps only the last two
+                // digits, so 100 gives 00, the last sequence tried.
                 if (i >= 100)
                 {
                     throw new InvalidOperationException("当日订单号已用完");

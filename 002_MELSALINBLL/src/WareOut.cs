@@ -42,8 +42,8 @@ namespace MELSALIN.BLL
                 {
                     throw new InvalidOperationException("No free outgoing order number is left for this shop today.");
                 }
-                // Strings.Right keeps two digits, so from 100 onward the number wraps, and a day
-                // can have at most 99 distinct numbers. The result is upper-cased.
+                // Strings.Right keeps two digits, so 100 gives 00, the last number tried; a day
+                // can have at most 100 distinct numbers. The result is upper-cased.
                 RIDParams = string.Format("CK{0}{1}{2}", ShopID, strid, Strings.Right("00" + MaxID.ToString(), 2)).ToUpper();
             }
             while (dal.Exists(RIDParams));
