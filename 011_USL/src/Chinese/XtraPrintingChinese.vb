@@ -18,10 +18,10 @@ Public Class XtraPrintingChinese
     End Property
 
     ''' <summary>
-    ''' Ids with no Case below return the empty result, so those items show no text.
+    ''' Ids with no Case below return the base localizer's default text.
     ''' </summary>
     Public Overrides Function GetLocalizedString(ByVal id As DevExpress.XtraPrinting.Localization.PreviewStringId) As String
-        ' Never assigned, so it stays empty and is what every unlisted id gets.
+        ' Never assigned, so it stays empty; unlisted ids get the base localizer's text instead.
         Dim result As String = ""
         ' Select Case takes the first matching Case, so each number must appear only once. A
         ' second Case with the same number would never be reached.
@@ -281,7 +281,7 @@ Public Class XtraPrintingChinese
                 Return "工具栏"
         End Select
         ' Reached only when no Case matched.
-        Return result
+        Return MyBase.GetLocalizedString(id)
     End Function
 End Class
 End Namespace
