@@ -31,13 +31,13 @@ Public Class FrmDataBackup
         Close()
     End Sub
     Private Sub BackUp()
-        Dim sFileName As String = TxtFileName.Text.Trim
+        Dim sFileName As String = CStr(Me.Invoke(New Func(Of String)(Function() TxtFileName.Text.Trim)))
+        Dim bServer As Boolean = CBool(Me.Invoke(New Func(Of Boolean)(Function() ChkServer.Checked)))
         Dim db As New MELSALIN.BLL.DataBase
         Try
-            If ChkServer.Checked Then
+            If bServer Then
                 If db.BackUpLocal(sFileName) Then
-                    PictureBox.Visible = False
-                    BtnYes.Enabled = True
+                    ShowIdle()
                     MsgBox("数据库备份成功！", MsgBoxStyle.Information, "成功")
                     Return
                 Else
@@ -45,8 +45,7 @@ Public Class FrmDataBackup
                 End If
             Else
                 If db.BackUp(sFileName) Then
-                    PictureBox.Visible = False
-                    BtnYes.Enabled = True
+                    ShowIdle()
                     MsgBox("数据库备份成功！", MsgBoxStyle.Information, "成功")
                 Else
                     MsgBox("数据库备份失败！", MsgBoxStyle.Exclamation, "成功")
@@ -57,13 +56,20 @@ Public Class FrmDataBackup
         Finally
             ' Runs on every path, including the Return above and any exception, so the image is
             ' hidden and the button re-enabled.
-            PictureBox.Visible = False
-            BtnYes.Enabled = True
+            ShowIdle()
         End Try
     End Sub
+    Private Sub ShowIdle()
+        If InvokeRequired Then
+            If Not IsDisposed Then BeginInvoke(New MethodInvoker(AddressOf ShowIdle))
+            Return
+        End If
+        PictureBox.Visible = False
+        BtnYes.Enabled = True
+    End Sub
     ''' <summary>
-    ''' BackUp runs on its own thread and sets PictureBox, BtnYes and ChkServer directly, which
-    ''' depends on the cross-thread check being turned off here.
+    ''' BackUp runs on its own thread and reaches PictureBox, BtnYes, TxtFileName and ChkServer
+    ''' through Invoke and BeginInvoke on the form.
     ''' </summary>
     Sub New()
 
