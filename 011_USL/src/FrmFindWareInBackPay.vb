@@ -130,7 +130,7 @@ Public Class FrmFindWareInBackPay
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
         ' Row 0 is the header.
         If Me.FlexGrid.Row > 0 Then
-            If Me.FlexGrid.Item(Me.FlexGrid.Row, 1) IsNot Nothing Then
+            If Me.FlexGrid.Item(Me.FlexGrid.Row, 1) IsNot Nothing AndAlso Me.MyBllProvideMoney.Exists(Me.FlexGrid.Item(Me.FlexGrid.Row, 1).ToString.Trim) Then
                 Dim frmRptMoneyInOut As New RptMoneyInOut()
                 frmRptMoneyInOut.OrderID = Me.FlexGrid.Item(Me.FlexGrid.Row, 1).ToString.Trim
                 frmRptMoneyInOut.OrderType = RptMoneyInOut.OrderPayTypeEnum.WareInBackPay
