@@ -87,8 +87,8 @@ Public Class FrmFindWareOutBack
         ' least one order.
         If FlexGrid.Rows.Count > 2 Then
             FlexGrid.Row = 1
-            RefreshWareDetail()
         End If
+        RefreshWareDetail()
     End Sub
 
     '   选择改变或者排序后
@@ -100,7 +100,7 @@ Public Class FrmFindWareOutBack
             If FlexGrid.Row = FlexGrid.Rows.Count - 1 Then
                 ' The last row is the totals row, so selection is moved up to the last order. A
                 ' count of 2 is header plus totals with no orders; the selection then stays and
-                ' RefreshWareDetail skips it.
+                ' RefreshWareDetail shows no details for it.
                 FlexGrid.Row = FlexGrid.Rows.Count - 2
             End If
         End If
@@ -109,6 +109,7 @@ Public Class FrmFindWareOutBack
     End Sub
 
     Private Sub RefreshWareDetail()
+        FlexGridWare.Rows.Count = 1
         If FlexGrid.Row > 0 Then
             ' Row 0 is the header and the last row is the totals row; neither has details.
             If FlexGrid.Row < FlexGrid.Rows.Count - 1 Then
@@ -212,9 +213,8 @@ Public Class FrmFindWareOutBack
     End Sub
 
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
-        ' Skips the header row and empty cells. The totals row still passes and is looked up as
-        ' order 合计.
-        If FlexGrid.Row > 0 AndAlso FlexGrid(FlexGrid.Row, 1) IsNot Nothing Then
+        ' Skips the header row, the totals row and empty cells.
+        If FlexGrid.Row > 0 AndAlso FlexGrid.Row < FlexGrid.Rows.Count - 1 AndAlso FlexGrid(FlexGrid.Row, 1) IsNot Nothing Then
             Dim frm As New RptWareInOut
             frm.OrderID = FlexGrid(FlexGrid.Row, 1).ToString.Trim
             frm.OrderType = RptWareInOut.OrderTypeEnum.WareOutBack
