@@ -106,7 +106,7 @@ Public Class FrmFindWareOutPay
         End If
         If ChkEventMan.Checked Then BuildSQLWhere = BuildSQLWhere & " And ReceiptMoneyMan='" & TxtEventMan.Text.Trim.Replace("'", "''") & "'"
         ' Both bounds are whole days and inclusive.
-        If ChkDate.Checked Then BuildSQLWhere = BuildSQLWhere & "And MoneyDate >='" & Format(DateSmall.Value, "yyyy-MM-dd") & "' And MoneyDate <='" & Format(DateLarge.Value, "yyyy-MM-dd") & "'"
+        If ChkDate.Checked Then BuildSQLWhere = BuildSQLWhere & " And MoneyDate >='" & Format(DateSmall.Value, "yyyy-MM-dd") & "' And MoneyDate <='" & Format(DateLarge.Value, "yyyy-MM-dd") & "'"
         ' Matches the combo text against PayType, and the combo items are the trimmed PayTypeName
         ' values.
         If ChkPayType.Checked Then BuildSQLWhere = BuildSQLWhere & " And PayType='" & CboPayType.Text.Trim.Replace("'", "''") & "'"
