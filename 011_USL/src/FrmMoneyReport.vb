@@ -21,6 +21,7 @@ Public Class FrmMoneyReport
         InitStrSQLWhere()   '初始化StrSQLWhere()
         InitDataTable() '初始化数据表
         InitSumMoney()  '初始化总计
+        If PrintWho > 0 Then FillGrid(PrintWho)
 
         ' Shown with one decimal, so a total of 1234.56 appears as 1234.6.
         ButtonEdit1.EditValue = SumMoney(1).ToString("0.0")
@@ -218,7 +219,7 @@ Public Class FrmMoneyReport
     End Sub
 
     Private Sub BtnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExcel.Click
-        On Error Resume Next
+        On Error GoTo SaveFailed
         If SaveFileDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             Dim strExcelName As String = SaveFileDialog.FileName.Trim
             If strExcelName <> "" Then
@@ -226,6 +227,9 @@ Public Class FrmMoneyReport
                 FlexGrid.SaveExcel(strExcelName, "明细", C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
             End If
         End If
+        Exit Sub
+SaveFailed:
+        MsgBox("出错了！ 错误描述：" & Err.Description, MsgBoxStyle.Critical, "未知错误")
     End Sub
 
     Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClose.Click
