@@ -438,12 +438,13 @@ Public Class FrmWare
     End Sub
 
     Private Sub Menu添加兄弟类别_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu添加兄弟类别.Click
+        If TreeWareCatalog.SelectedNode.Parent Is Nothing Then Return
         Dim CatalogName As String = InputBox("请输入要添加类别的名称，然后单击""确定""", "类别名称")
         If CatalogName = "" Then Return
         With MyMdlWareCatalog
             .CatalogID = MyBllWareCatalog.GetMaxID
             .ShowOrder = 0
-            ' The root has no Parent, so this menu is disabled for it.
+            ' The root has no Parent, so nothing is added for it.
             .ParentID = TreeWareCatalog.SelectedNode.Parent.Name.Trim
             .CatalogName = CatalogName.Trim
         End With
@@ -531,8 +532,16 @@ Public Class FrmWare
                     Dim MyModel As MELSALIN.Model.Ware = MyBllWare.GetModel(MyWareID)
                     MyModel.CatalogID = Frm.strCatalogID
                     MyBllWare.Update(MyModel)
-                    ' The ware no longer belongs to the listed category, so its row is dropped.
-                    FlexGrid.Rows.Remove(FlexGrid.Row)
+                    ' The all-wares view keeps the row with its new category; any other view no
+                    ' longer lists the ware, so its row is dropped.
+                    If TreeWareCatalog.SelectedNode IsNot Nothing AndAlso TreeWareCatalog.SelectedNode.Name = "0" Then
+                        FlexGrid(FlexGrid.Row, 6) = MyModel.CatalogID.Trim
+                        FlexGrid(FlexGrid.Row, 7) = MyBllWareCatalog.GetCatalogPath(MyModel.CatalogID.ToString.Trim)
+                        ShowTextFromFlexGrid()
+                    Else
+                        FlexGrid.Rows.Remove(FlexGrid.Row)
+                    End If
+                    RefreshSumCount()
                     MsgBox("操作成功！", MsgBoxStyle.Information, "成功")
                 Catch Ex As Exception
                     MsgBox("出错了！ 错误描述：" & Ex.Message, MsgBoxStyle.Critical, "未知错误")
