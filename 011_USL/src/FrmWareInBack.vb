@@ -136,7 +136,7 @@ NoSuchProvide:
         FillListView(NewCatalogID)
     End Sub
     Private Sub FillListView(ByVal CatelogID As String)
-        On Error Resume Next
+        On Error GoTo FillError
         Dim Lvi As ListViewItem
         Dim Dr As DataRow
         Dim WareTable As DataTable
@@ -164,6 +164,9 @@ NoSuchProvide:
             Lvi = New ListViewItem(lvs, -1)
             ListViewWare.Items.Add(Lvi)
         Next
+        Exit Sub
+FillError:
+        MsgBox("出错了！ 错误描述：" & Err.Description, MsgBoxStyle.Critical, "未知错误")
     End Sub
     Private Sub ListView1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewWare.MouseClick
         Dim Lvi As ListViewItem
@@ -330,7 +333,7 @@ NoSuchProvide:
             ' Editing the amount (col 8) recalculates the unit price from it; editing anything
             ' else recalculates the amount. For example, quantity 4 with amount 10 gives price
             ' 2.50, and quantity 3 at price 1.50 gives amount 4.50.
-            FlexGridWare(e.Row, 7) = Format(Val(FlexGridWare(e.Row, 8).ToString) / Val(FlexGridWare(e.Row, 6).ToString), "0.00")
+            If Val(FlexGridWare(e.Row, 6).ToString) <> 0 Then FlexGridWare(e.Row, 7) = Format(Val(FlexGridWare(e.Row, 8).ToString) / Val(FlexGridWare(e.Row, 6).ToString), "0.00")
         Else
             FlexGridWare(e.Row, 8) = Format(Val(FlexGridWare(e.Row, 6).ToString) * Val(FlexGridWare(e.Row, 7).ToString), "0.00")
         End If
