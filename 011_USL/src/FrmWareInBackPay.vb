@@ -36,6 +36,7 @@ Public Class FrmWareInBackPay
         ' In edit mode the supplier and refund number are locked, because the save path finds the
         ' stored records by them.
         If isEditing = True Then
+            isAdding = False
             EditingFillInf()
             CboProvide.Enabled = False
             TxtID.Enabled = False
