@@ -149,9 +149,15 @@ Public Class FrmWareInPay
         Try
             If isAdding Then
                 MyBllProvide.Update(MyModelProvide)
-                MyBllProvideMoney.Add(MyModelProvideMoney)
-                ' The three writes run separately, so a failure partway leaves the earlier ones
-                ' saved.
+                Try
+                    MyBllProvideMoney.Add(MyModelProvideMoney)
+                Catch
+                    MyModelProvide.ShouldPay = PreMoney
+                    MyBllProvide.Update(MyModelProvide)
+                    Throw
+                End Try
+                ' The three writes run separately. If the payment record fails, the supplier balance
+                ' is restored; a failure in the last write leaves the earlier ones saved.
                 MyBllParameter.Update(MyModelParameter)
             ElseIf isEditing Then
                 PreShouldPay = MyBllProvide.GetModel(CboProvide.EditValue.ToString.Trim).ShouldPay
