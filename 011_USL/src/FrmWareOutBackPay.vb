@@ -196,7 +196,13 @@ Public Class FrmWareOutBackPay
 
                     MyBllCustomer.Update(MyCustomerModel)
 
-                    bllCustomerMoney.Add(MyCustomerMoneyModel)
+                    Try
+                        bllCustomerMoney.Add(MyCustomerMoneyModel)
+                    Catch
+                        MyCustomerModel.ShouldReceipt = OldMoney
+                        MyBllCustomer.Update(MyCustomerModel)
+                        Throw
+                    End Try
 
                     ' The parameter record is written back only when adding.
                     MyBllParameter.Update(MyParameterModel)
