@@ -543,7 +543,7 @@ Partial Class RptWareInOut
         Me.TxtCorpPhone.Name = "TxtCorpPhone"
         Me.TxtCorpPhone.Padding = New DevExpress.XtraPrinting.PaddingInfo(2, 2, 0, 0, 100.0!)
         Me.TxtCorpPhone.ParentStyleUsing.UseForeColor = False
-        Me.TxtCorpPhone.Size = New System.Drawing.Size(323, 18)
+        Me.TxtCorpPhone.Size = New System.Drawing.Size(241, 18)
         Me.TxtCorpPhone.Text = "TxtCorpPhone"
         Me.TxtCorpPhone.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleLeft
         '
