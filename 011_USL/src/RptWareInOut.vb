@@ -297,9 +297,9 @@ Public Class RptWareInOut
                 Next
         End Select
         '合计
-        SumMoney = Math.Round(SumMoney, 1)
-        ' The total is rounded to one decimal with Math.Round's default banker's rounding. For
-        ' example, 47.05 becomes 47.0 and 47.15 becomes 47.2. The figure cell and the
+        SumMoney = Math.Round(SumMoney, 2)
+        ' The total is rounded to two decimals with Math.Round's default banker's rounding. For
+        ' example, 47.045 becomes 47.04 and 47.055 becomes 47.06. The figure cell and the
         ' capital-numeral cell both use this same rounded value.
         TxtSumMoney.Text = "￥" + SumMoney.ToString
         '合计大写
