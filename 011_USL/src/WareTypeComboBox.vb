@@ -37,6 +37,7 @@ Public Class WareTypeComboBox
     Private Sub WareTypeComboBox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Me.DesignMode = True Then Exit Sub
         FillTreeArea()
+        If _CatalogID <> "" Then CatalogID = _CatalogID
     End Sub
     Private Sub FillTreeArea()
 
