@@ -74,6 +74,8 @@ Public Class FrmFindWareOut
         If FlexGrid.Rows.Count > 2 Then
             FlexGrid.Row = 1
             Call RefreshWareDetail()
+        Else
+            FlexGridWare.Rows.Count = 1
         End If
     End Sub
 
