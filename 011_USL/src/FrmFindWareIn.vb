@@ -169,8 +169,7 @@ Public Class FrmFindWareIn
     End Sub
 
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
-        ' This path previews without the Exists check that the context menu uses.
-        If Me.FlexGrid.Row > 0 AndAlso Me.FlexGrid(Me.FlexGrid.Row, 1) IsNot Nothing Then
+        If Me.FlexGrid.Row > 0 AndAlso Me.FlexGrid(Me.FlexGrid.Row, 1) IsNot Nothing AndAlso MyBllWareIn.Exists(Me.FlexGrid(Me.FlexGrid.Row, 1).ToString.Trim) Then
             Dim MyOrderForm As New RptWareInOut
             MyOrderForm.OrderID = Me.FlexGrid(Me.FlexGrid.Row, 1).ToString.Trim
             MyOrderForm.OrderType = RptWareInOut.OrderTypeEnum.WareIn

@@ -210,7 +210,7 @@ Public Class FrmFindWareInBack
     End Sub
 
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
-        If Me.FlexGrid.Row > 0 AndAlso Me.FlexGrid.Item(Me.FlexGrid.Row, 1) IsNot Nothing Then
+        If Me.FlexGrid.Row > 0 AndAlso Me.FlexGrid.Item(Me.FlexGrid.Row, 1) IsNot Nothing AndAlso Me.MyBllWareInBack.Exists(Me.FlexGrid.Item(Me.FlexGrid.Row, 1).ToString.Trim) Then
             Dim RptForm As New RptWareInOut
             RptForm.OrderID = Me.FlexGrid.Item(Me.FlexGrid.Row, 1).ToString.Trim
             RptForm.OrderType = RptWareInOut.OrderTypeEnum.WareInBack

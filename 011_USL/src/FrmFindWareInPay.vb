@@ -138,7 +138,7 @@ Public Class FrmFindWareInPay
     End Sub
 
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
-        If FlexGrid.Row > 0 AndAlso FlexGrid(FlexGrid.Row, 1) IsNot Nothing Then
+        If FlexGrid.Row > 0 AndAlso FlexGrid(FlexGrid.Row, 1) IsNot Nothing AndAlso MyBllProvideMoney.Exists(FlexGrid(FlexGrid.Row, 1).ToString.Trim) Then
 
             Dim rptObj As New RptMoneyInOut
             rptObj.OrderID = FlexGrid(FlexGrid.Row, 1).ToString.Trim

@@ -132,7 +132,7 @@ Public Class FrmFindWareOutBackPay
     End Sub
 
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
-        If FlexGrid.Row > 0 AndAlso Not FlexGrid.Item(FlexGrid.Row, 1) Is Nothing Then
+        If FlexGrid.Row > 0 AndAlso Not FlexGrid.Item(FlexGrid.Row, 1) Is Nothing AndAlso MyBllCustomerMoney.Exists(FlexGrid.Item(FlexGrid.Row, 1).ToString.Trim) Then
             Dim rpt As New RptMoneyInOut
             rpt.OrderID = FlexGrid.Item(FlexGrid.Row, 1).ToString.Trim
             rpt.OrderType = RptMoneyInOut.OrderPayTypeEnum.WareOutBackPay

@@ -121,7 +121,7 @@ Public Class FrmFindWareOutPay
     End Sub
 
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
-        If FlexGrid.Row > 0 AndAlso Not FlexGrid.Item(FlexGrid.Row, 1) Is Nothing Then
+        If FlexGrid.Row > 0 AndAlso Not FlexGrid.Item(FlexGrid.Row, 1) Is Nothing AndAlso MyBllCustomerMoney.Exists(FlexGrid.Item(FlexGrid.Row, 1).ToString.Trim) Then
             Dim PrintDlg As New RptMoneyInOut
             PrintDlg.OrderID = FlexGrid.Item(FlexGrid.Row, 1).ToString.Trim
             PrintDlg.OrderType = RptMoneyInOut.OrderPayTypeEnum.WareOutPay

@@ -167,7 +167,7 @@ Public Class FrmFindWareOut
     End Sub
 
     Private Sub BtnPrintCurOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrintCurOrder.Click
-        If FlexGrid.Row > 0 AndAlso Not (FlexGrid.Item(FlexGrid.Row, 1) Is Nothing) Then
+        If FlexGrid.Row > 0 AndAlso Not (FlexGrid.Item(FlexGrid.Row, 1) Is Nothing) AndAlso MyBllWareOut.Exists(FlexGrid.Item(FlexGrid.Row, 1).ToString.Trim) Then
             Dim mRpt As New RptWareInOut
             mRpt.OrderID = FlexGrid.Item(FlexGrid.Row, 1).ToString.Trim
             mRpt.OrderType = RptWareInOut.OrderTypeEnum.WareOut
