@@ -79,6 +79,8 @@ Public Class FrmFindWareIn
         If Me.FlexGrid.Rows.Count > 2 Then
             Me.FlexGrid.Row = 1
             RefreshWareDetail()
+        Else
+            FlexGridWare.Rows.Count = 1
         End If
     End Sub
     ''' <summary>

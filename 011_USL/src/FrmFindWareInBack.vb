@@ -102,6 +102,8 @@ Public Class FrmFindWareInBack
             ' is selected and its goods are shown.
             Me.FlexGrid.Row = 1
             Me.RefreshWareDetail()
+        Else
+            Me.FlexGridWare.Rows.Count = 1
         End If
     End Sub
 
@@ -118,8 +120,7 @@ Public Class FrmFindWareInBack
     End Sub
 
     Private Sub RefreshWareDetail()
-        ' Row 0 is the header and the last row is always the totals row. With no matches the grid
-        ' has 2 rows, so the details stay empty.
+        ' Row 0 is the header and the last row is always the totals row.
         If Me.FlexGrid.Row > 0 AndAlso Me.FlexGrid.Row < Me.FlexGrid.Rows.Count - 1 Then
             Dim OrderID As String
             ' Column 1 holds the order number because every grid line starts with a tab, which
