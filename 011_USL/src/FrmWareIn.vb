@@ -432,7 +432,7 @@ Public Class FrmWareIn
             ' Editing the amount column (8) works the price back from amount ÷ quantity, so 10.00
             ' for 4 gives 2.50. Editing any other column works the amount forward as quantity ×
             ' price, so 3 × 2.50 gives 7.50.
-            FlexGridWare(e.Row, 7) = Format(Val(FlexGridWare(e.Row, 8).ToString()) / Val(FlexGridWare(e.Row, 6).ToString()), "0.00")
+            If Val(FlexGridWare(e.Row, 6).ToString()) <> 0 Then FlexGridWare(e.Row, 7) = Format(Val(FlexGridWare(e.Row, 8).ToString()) / Val(FlexGridWare(e.Row, 6).ToString()), "0.00")
         Else
             FlexGridWare(e.Row, 8) = Format(Val(FlexGridWare(e.Row, 6).ToString()) * Val(FlexGridWare(e.Row, 7).ToString()), "0.00")
         End If

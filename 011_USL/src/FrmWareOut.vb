@@ -355,7 +355,7 @@ Public Class FrmWareOut
         If e.Col = 8 Then '编辑总金额列
             ' Editing the line total works back to the unit price at six decimals. Example: a
             ' total of 10.00 over a quantity of 3 gives 3.333333.
-            Me.FlexGridWare.Item(e.Row, 7) = Format(Val(Me.FlexGridWare.Item(e.Row, 8).ToString) / Val(Me.FlexGridWare.Item(e.Row, 6).ToString), "0.000000")
+            If Val(Me.FlexGridWare.Item(e.Row, 6).ToString) <> 0 Then Me.FlexGridWare.Item(e.Row, 7) = Format(Val(Me.FlexGridWare.Item(e.Row, 8).ToString) / Val(Me.FlexGridWare.Item(e.Row, 6).ToString), "0.000000")
         Else '编辑数量或单价列
             ' Any other edited column recomputes the line total as quantity times price at two
             ' decimals. Example: 3 × 2.50 gives 7.50.

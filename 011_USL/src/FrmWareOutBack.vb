@@ -343,7 +343,7 @@ Public Class FrmWareOutBack
         ' Editing the total derives the price from it: 25 / 4 gives 6.25. Any other edited column
         ' recomputes the total instead: 3 × 2.50 gives 7.50.
         If e.Col = 8 Then
-            Me.FlexGridWare.Item(e.Row, 7) = Format(Val(Me.FlexGridWare.Item(e.Row, 8).ToString) / Val(Me.FlexGridWare.Item(e.Row, 6).ToString), "0.00")
+            If Val(Me.FlexGridWare.Item(e.Row, 6).ToString) <> 0 Then Me.FlexGridWare.Item(e.Row, 7) = Format(Val(Me.FlexGridWare.Item(e.Row, 8).ToString) / Val(Me.FlexGridWare.Item(e.Row, 6).ToString), "0.00")
         Else
             Me.FlexGridWare.Item(e.Row, 8) = Format(Val(Me.FlexGridWare.Item(e.Row, 6).ToString) * Val(Me.FlexGridWare.Item(e.Row, 7).ToString), "0.00")
         End If
