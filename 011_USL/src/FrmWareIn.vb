@@ -186,7 +186,7 @@ Public Class FrmWareIn
     End Sub
 
     Private Sub FillListView(ByVal CatelogID As String)
-        On Error Resume Next
+        On Error GoTo FillError
         Dim MyBllWare As New BLL.Ware
         Dim MyDominWare As DataTable
         If CatelogID = "0" Then
@@ -208,6 +208,9 @@ Public Class FrmWareIn
             ms = New ListViewItem(str)
             ListViewWare.Items.Add(ms)
         Next
+        Exit Sub
+FillError:
+        MsgBox("出错了！ 错误描述：" & Err.Description, MsgBoxStyle.Critical, "未知错误")
     End Sub
 #End Region
 

@@ -151,9 +151,7 @@ Public Class FrmWareOut
     End Sub
     '填充所选类别下的商品列表视图
     Private Sub FillListView(ByVal CatelogID As String)
-        ' Any error while filling is skipped, so a failure can leave the list partly filled or
-        ' empty without a message.
-        On Error Resume Next
+        On Error GoTo FillError
         Dim MyBllWare As New MELSALIN.BLL.Ware
         Dim dr As DataRow
         Dim mydataTable As DataTable
@@ -176,6 +174,9 @@ Public Class FrmWareOut
             MyWareItem = New ListViewItem(wareItem, -1)
             Me.ListViewWare.Items.Add(MyWareItem)
         Next
+        Exit Sub
+FillError:
+        MsgBox("出错了！ 错误描述：" & Err.Description, MsgBoxStyle.Critical, "未知错误")
     End Sub
     Private Sub ListView1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewWare.MouseClick
         Dim lv As ListView = CType(sender, ListView)

@@ -148,8 +148,7 @@ Public Class FrmWareOutBack
     End Sub
 
     Private Sub FillListView(ByVal CatelogID As String)
-        ' A failing statement is skipped, so the list may be left partly filled.
-        On Error Resume Next
+        On Error GoTo FillError
         Dim MyBllWare As New BLL.Ware
         Dim dt As DataTable
         If CatelogID = "0" Then
@@ -175,6 +174,9 @@ Public Class FrmWareOutBack
             li = New ListViewItem(Items, -1)
             Me.ListViewWare.Items.Add(li)
         Next
+        Exit Sub
+FillError:
+        MsgBox("出错了！ 错误描述：" & Err.Description, MsgBoxStyle.Critical, "未知错误")
     End Sub
 
     Private Sub ListView1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewWare.MouseClick
