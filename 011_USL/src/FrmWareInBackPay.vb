@@ -165,7 +165,13 @@ Public Class FrmWareInBackPay
                 '更新供应商的应付款金额
                 MyBllProvide.Update(MyModelProvider)
 
-                MyBllProviderMoney.Add(MyModelProvideMoney)
+                Try
+                    MyBllProviderMoney.Add(MyModelProvideMoney)
+                Catch
+                    MyModelProvider.ShouldPay = DouShouldPay
+                    MyBllProvide.Update(MyModelProvider)
+                    Throw
+                End Try
                 ' The parameter record is written back only when a refund is added.
                 MyBllParameter.Update(MyModelParameter)
             ElseIf isEditing = True Then

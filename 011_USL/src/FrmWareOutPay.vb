@@ -193,7 +193,13 @@ Public Class FrmWareOutPay
         Try
             If isAdding = True Then
                 MyBllCustomer.Update(ModelCustomer)
-                MyBllCustomerMoney.Add(ModelCustomerMoney)
+                Try
+                    MyBllCustomerMoney.Add(ModelCustomerMoney)
+                Catch
+                    ModelCustomer.ShouldReceipt = OriginalShould
+                    MyBllCustomer.Update(ModelCustomer)
+                    Throw
+                End Try
                 MyBllParameter.Update(ModelParameter)
             ElseIf isEditing = True Then
                 ' When editing, the balance is rebuilt from the stored value and only the change
