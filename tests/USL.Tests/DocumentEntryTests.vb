@@ -98,6 +98,28 @@ Public Class DocumentEntryTests
         Assert.Equal(received.OrderID, New BLL.Parameter().GetModel().WareOutPayMaxID)
     End Sub
 
+    ''' <summary>金额填在数量为 0 的行上不改单价；打印的销售单合计与大写保留到分</summary>
+    <Fact>
+    Public Sub Sale_AmountOnRowWithoutQuantity_KeepsPrice_PrintedTotalKeepsCents()
+        Dim a As String = NewWare("销售丙", 9.03D), customer As String = NewCustomer(0D)
+        Dim ui As New UiRunner
+        ui.Run(Sub(r)
+                   Dim frm As USL.FrmWareOut = OpenFromMenu(Of USL.FrmWareOut)("销售单SToolStripMenuItem")
+                   UiRunner.Find(Of Control)(frm, "CboCustomer").Text = New BLL.Customer().GetModel(customer).CustomerName
+                   AddByCode(frm, a)
+                   AddByCode(frm, a)
+                   Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = UiRunner.Find(Of C1.Win.C1FlexGrid.C1FlexGrid)(frm, "FlexGridWare")
+                   EditCell(grid, 1, 6, "0")
+                   EditCell(grid, 1, 8, "5")
+                   EditCell(grid, 1, 6, "2")
+                   Assert.Equal("18.06", grid(1, 8))
+                   UiRunner.Find(Of TextBox)(frm, "TxtFactMoney").Text = "6"
+                   UiRunner.Find(Of CheckBox)(frm, "ChkPrintWareOut").Checked = True
+                   UiRunner.Find(Of Button)(frm, "BtnSave").PerformClick()
+                   Assert.Contains("壹拾捌元零陆分", PreviewTexts())
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub PurchaseReturn_SavesRefundAndLowersSupplierBalance()
         Dim a As String = NewWare("退货甲", 5D)
