@@ -21,8 +21,6 @@ Public Class XtraPrintingChinese
     ''' Ids with no Case below return the base localizer's default text.
     ''' </summary>
     Public Overrides Function GetLocalizedString(ByVal id As DevExpress.XtraPrinting.Localization.PreviewStringId) As String
-        ' Never assigned, so it stays empty; unlisted ids get the base localizer's text instead.
-        Dim result As String = ""
         ' Select Case takes the first matching Case, so each number must appear only once. A
         ' second Case with the same number would never be reached.
         Select Case id
