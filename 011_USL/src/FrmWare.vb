@@ -10,7 +10,7 @@ Public Class FrmWare
     Private MyMdlWareCatalog As New MELSALIN.Model.WareCatalog
     Private MyBllWare As New MELSALIN.BLL.Ware
     '鼠标右键单击时，节点的节点
-    Private MoWareightClickNode As TreeNode = Nothing
+    Private MouseClickNode As TreeNode = Nothing
 
     Private Sub FrmWare_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FillTreeArea()
@@ -346,19 +346,19 @@ Public Class FrmWare
 
     Private Sub TreeWareCatalog_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeWareCatalog.NodeMouseClick
         Dim Point As Point = TreeWareCatalog.PointToScreen(New Point(e.X, e.Y))
-        MoWareightClickNode = TreeWareCatalog.GetNodeAt(e.X, e.Y)
+        MouseClickNode = TreeWareCatalog.GetNodeAt(e.X, e.Y)
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            If MoWareightClickNode IsNot Nothing Then
-                TreeWareCatalog.SelectedNode = MoWareightClickNode
+            If MouseClickNode IsNot Nothing Then
+                TreeWareCatalog.SelectedNode = MouseClickNode
                 ' The root cannot be renamed, deleted or given siblings. A category that has
                 ' children cannot be deleted.
-                If MoWareightClickNode.Name = "0" Then
+                If MouseClickNode.Name = "0" Then
                     ContextMenuCatalog.Items("添加子类别").Enabled = True
                     ContextMenuCatalog.Items("添加兄弟类别").Enabled = False
                     Me.Menu添加兄弟类别.Enabled = False
                     ContextMenuCatalog.Items("删除类别").Enabled = False
                     ContextMenuCatalog.Items("重命名类别").Enabled = False
-                ElseIf MoWareightClickNode.Nodes.Count > 0 Then
+                ElseIf MouseClickNode.Nodes.Count > 0 Then
                     ContextMenuCatalog.Items("添加子类别").Enabled = True
                     ContextMenuCatalog.Items("添加兄弟类别").Enabled = True
                     Me.Menu添加兄弟类别.Enabled = True
@@ -374,14 +374,14 @@ Public Class FrmWare
                 ContextMenuCatalog.Show(Point.X, Point.Y)
             End If
         ElseIf e.Button = Windows.Forms.MouseButtons.Left Then
-            If MoWareightClickNode IsNot Nothing Then
-                TreeWareCatalog.SelectedNode = MoWareightClickNode
-                If MoWareightClickNode.Name = "0" Then
+            If MouseClickNode IsNot Nothing Then
+                TreeWareCatalog.SelectedNode = MouseClickNode
+                If MouseClickNode.Name = "0" Then
                     Me.Menu添加子类别.Enabled = True
                     Me.Menu添加兄弟类别.Enabled = False
                     Me.Tool重命名.Enabled = False
                     Me.Tool删除.Enabled = False
-                ElseIf MoWareightClickNode.Nodes.Count > 0 Then
+                ElseIf MouseClickNode.Nodes.Count > 0 Then
                     Me.Menu添加子类别.Enabled = True
                     Me.Menu添加兄弟类别.Enabled = True
                     Me.Tool重命名.Enabled = True
