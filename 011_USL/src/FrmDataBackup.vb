@@ -30,6 +30,10 @@ Public Class FrmDataBackup
         End Try
         Close()
     End Sub
+    ''' <summary>
+    ''' BackUp runs on its own thread and reaches PictureBox, BtnYes, TxtFileName and ChkServer
+    ''' through Invoke and BeginInvoke on the form.
+    ''' </summary>
     Private Sub BackUp()
         Dim sFileName As String = CStr(Me.Invoke(New Func(Of String)(Function() TxtFileName.Text.Trim)))
         Dim bServer As Boolean = CBool(Me.Invoke(New Func(Of Boolean)(Function() ChkServer.Checked)))
@@ -67,10 +71,6 @@ Public Class FrmDataBackup
         PictureBox.Visible = False
         BtnYes.Enabled = True
     End Sub
-    ''' <summary>
-    ''' BackUp runs on its own thread and reaches PictureBox, BtnYes, TxtFileName and ChkServer
-    ''' through Invoke and BeginInvoke on the form.
-    ''' </summary>
     Sub New()
 
         ' 此调用是 Windows 窗体设计器所必需的。
