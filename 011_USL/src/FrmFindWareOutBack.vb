@@ -122,7 +122,6 @@ Public Class FrmFindWareOutBack
                 MyStrWhere = "OrderID='" + Replace(OrderID, "'", "''") + "'"
                 Try
                     MyDateView = MyBllWareOutBackDetail.GetList(MyStrWhere).Tables(0).DefaultView
-                    FlexGridWare.Rows.Count = 1
 
                     Dim MyStr As String
                     For Each MyDataRowView In MyDateView
