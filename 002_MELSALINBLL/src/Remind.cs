@@ -267,14 +267,14 @@ namespace MELSALIN.BLL
                         int OrderCount1 = new SuiteOrderShoot().GetDataSet(
                            this.GetOrderIn(ShopID) + " And ShootDate = '" +
                            Day.ToString("yyyy-MM-dd") + "'").Tables[0].Rows.Count;  
-                        // This second reminder query covers the whole of today and is added on top
-                        // of RemindCount1, so a reminder later today is counted in both.
+                        // This second reminder query covers today up to the current moment, the
+                        // part RemindCount1 leaves out, so each of today's reminders counts once.
                         RemindCount2 =OrderCount1 + dal.GetDataSet(
                             this.GetOrderIn(ShopID) + 
                             " And RemindDate between '" + 
                             Day.ToString("yyyy-MM-dd") + 
-                            "' and '" + Day.Date.AddDays(1).ToString
-                            ("yyyy-MM-dd") + "' And RemindTypeID = " 
+                            "' and '" + DateTime.Now.ToString
+                            ("yyyy-MM-dd HH:mm:ss") + "' And RemindTypeID = " 
                             + RemindTypeID.ToString()).Tables[0].Rows.Count;
                         break;
                     case 1://选片
@@ -285,8 +285,8 @@ namespace MELSALIN.BLL
                             this.GetOrderIn(ShopID) + 
                             " And RemindDate between '" + 
                             Day.ToString("yyyy-MM-dd") + 
-                            "' and '" + Day.Date.AddDays(1).ToString
-                            ("yyyy-MM-dd") + "' And RemindTypeID = " 
+                            "' and '" + DateTime.Now.ToString
+                            ("yyyy-MM-dd HH:mm:ss") + "' And RemindTypeID = " 
                             + RemindTypeID.ToString()).Tables[0].Rows.Count;     
                         break;
                     case 2://终审
@@ -297,8 +297,8 @@ namespace MELSALIN.BLL
                             this.GetOrderIn(ShopID) + 
                             " And RemindDate between '" + 
                             Day.ToString("yyyy-MM-dd") + 
-                            "' and '" + Day.Date.AddDays(1).ToString
-                            ("yyyy-MM-dd") + "' And RemindTypeID = " 
+                            "' and '" + DateTime.Now.ToString
+                            ("yyyy-MM-dd HH:mm:ss") + "' And RemindTypeID = " 
                             + RemindTypeID.ToString()).Tables[0].Rows.Count;   
                         break;
                     case 3://取件
@@ -309,8 +309,8 @@ namespace MELSALIN.BLL
                             this.GetOrderIn(ShopID) + 
                             " And RemindDate between '" + 
                             Day.ToString("yyyy-MM-dd") + 
-                            "' and '" + Day.Date.AddDays(1).ToString
-                            ("yyyy-MM-dd") + "' And RemindTypeID = " 
+                            "' and '" + DateTime.Now.ToString
+                            ("yyyy-MM-dd HH:mm:ss") + "' And RemindTypeID = " 
                             + RemindTypeID.ToString()).Tables[0].Rows.Count;     
                         break;
                 }

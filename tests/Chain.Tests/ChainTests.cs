@@ -52,5 +52,14 @@ namespace Chain.Tests
             Assert.Equal(MELSALIN.BLL.Users.AuthenticationResult.ValidatePass, users.Authentication("S01", "admin", "123456"));
             Assert.Equal(MELSALIN.BLL.Users.AuthenticationResult.PwdNotRight, users.Authentication("S01", "admin", "654321"));
         }
+
+        [Fact]
+        public void Remind_TodaysCalendarCountsAReminderLaterTodayOnce()
+        {
+            MELSALIN.DBUtility.DbHelperSQL.ExecuteSql("insert into SuiteOrder(OrderID, ShopID) values ('T01', 'S02')");
+            new MELSALIN.BLL.Remind().Add(new MELSALIN.Model.Remind { ID = "R01", ShopID = "S02", OrderID = "T01", RemindTypeID = 0, RemindDate = DateTime.Today.AddDays(1).AddSeconds(-1), CustomerID = "", ManName = "", WomanName = "", Phone = "" });
+
+            Assert.Equal(1, new MELSALIN.BLL.Remind().GetSalesRoomCalendar("S02", DateTime.Today, 0));
+        }
     }
 }
