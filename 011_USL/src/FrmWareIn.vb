@@ -621,15 +621,21 @@ FillError:
                 Else
                     MyBllProvide.Update(MymdlProvide)
                 End If
-                MybllWareInSave.Add(MymdlWareIn)                         '添加入库主单
-                Dim MymdlWareInDetailAdd As New Model.WareInDetail
-                For Each MymdlWareInDetailAdd In MymdlWareInDetailCollection     '添加入库单详细单
-                    MybllWareInDetail.Add(MymdlWareInDetailAdd)
-                Next
-                MybllProvideMoney.Add(MymdlPayShould)
-                MybllProvideMoney.Add(MymdlPayFact)
-                ' The order number and payment number are written back only when adding.
-                MyBllParameter.Update(MymdlParameter)                           '更新采购单号和实付款单号
+                Try
+                    MybllWareInSave.Add(MymdlWareIn)                         '添加入库主单
+                    Dim MymdlWareInDetailAdd As New Model.WareInDetail
+                    For Each MymdlWareInDetailAdd In MymdlWareInDetailCollection     '添加入库单详细单
+                        MybllWareInDetail.Add(MymdlWareInDetailAdd)
+                    Next
+                    MybllProvideMoney.Add(MymdlPayShould)
+                    MybllProvideMoney.Add(MymdlPayFact)
+                    ' The order number and payment number are written back only when adding.
+                    MyBllParameter.Update(MymdlParameter)                           '更新采购单号和实付款单号
+                Catch
+                    MymdlProvide.ShouldPay = ShouldPay
+                    MyBllProvide.Update(MymdlProvide)
+                    Throw
+                End Try
 
                 ' Stock records are written only when the system parameter UseAutoStock is set.
                 ' They receive every detail line of the order.

@@ -468,21 +468,28 @@ FillError:
             Dim OldProvideShouldPay, WareInBackShouldMoney, WareInBackFirstMoney As Decimal
 
             ' Provider, header, details, money records, parameters and stock are saved one call at
-            ' a time, so a failure part way leaves the earlier calls in place.
+            ' a time, so a failure part way leaves the earlier calls in place. Only a new order's
+            ' change to the supplier's payable is put back.
             If Me.isAdding Then
                 '在新表单中添加表头，更新供货商对象应付
                 MyBllProvide.Update(MyMdlProvide)
-                MyBllWareInBack.Add(MyMdlWareInBack)
-                '在新表单中添加表体
-                MyMdlWareInDetail = New MELSALIN.Model.WareInBackDetail
-                For Each MyMdlWareInDetail In MyCollectionWareInBackDetail
-                    MyBllWareInBackDetail.Add(MyMdlWareInDetail)
-                Next
-                MyBllProvideMoney.Add(MyNewProvideMoneyPay)
-                Threading.Thread.Sleep(2) '保证唯一
-                MyBllProvideMoney.Add(MyNewProvideMoneyReceipt)
-                '更新参数（最大单据ID）
-                MyBllParameter.Update(MyMdlParameter)
+                Try
+                    MyBllWareInBack.Add(MyMdlWareInBack)
+                    '在新表单中添加表体
+                    MyMdlWareInDetail = New MELSALIN.Model.WareInBackDetail
+                    For Each MyMdlWareInDetail In MyCollectionWareInBackDetail
+                        MyBllWareInBackDetail.Add(MyMdlWareInDetail)
+                    Next
+                    MyBllProvideMoney.Add(MyNewProvideMoneyPay)
+                    Threading.Thread.Sleep(2) '保证唯一
+                    MyBllProvideMoney.Add(MyNewProvideMoneyReceipt)
+                    '更新参数（最大单据ID）
+                    MyBllParameter.Update(MyMdlParameter)
+                Catch
+                    MyMdlProvide.ShouldPay = TmpDecShouldMoney
+                    MyBllProvide.Update(MyMdlProvide)
+                    Throw
+                End Try
                 '如果自动出库,更新库存
                 If MyMdlParameter.UseAutoStock Then
                     Dim T As New BLL.StockWareOut

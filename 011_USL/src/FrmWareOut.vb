@@ -508,23 +508,30 @@ FillError:
         '入库
         Try
             ' Each BLL call writes on its own. If one throws, the catch shows the message and the
-            ' form stays open. Calls already made are not undone here.
+            ' form stays open. Calls already made are not undone here, except that a new order
+            ' puts the customer's balance back.
             If Me.isAdding Then
                 If Me.IsNewCustomer Then
                     Me.MyBllCustomer.Add(MdlCustomer)
                 Else
                     Me.MyBllCustomer.Update(MdlCustomer)
                 End If
-                MyBllWareOut.Add(MdlWareOut)
-                Dim MyDetailInMyCollectionDetail As New MELSALIN.Model.WareOutDetail
-                For Each MyDetailInMyCollectionDetail In MyCollectionDetail
-                    MyBllWareOutDetail.Add(MyDetailInMyCollectionDetail)
-                Next
-                MyBllCustomerMoney.Add(ShouldReceipt)
-                MyBllCustomerMoney.Add(FirstReceipt)
-                ' The parameter row is written only when adding, so the numbers taken by an edit
-                ' are never stored.
-                Me.MyBllParameter.Update(MyMdlParameter)
+                Try
+                    MyBllWareOut.Add(MdlWareOut)
+                    Dim MyDetailInMyCollectionDetail As New MELSALIN.Model.WareOutDetail
+                    For Each MyDetailInMyCollectionDetail In MyCollectionDetail
+                        MyBllWareOutDetail.Add(MyDetailInMyCollectionDetail)
+                    Next
+                    MyBllCustomerMoney.Add(ShouldReceipt)
+                    MyBllCustomerMoney.Add(FirstReceipt)
+                    ' The parameter row is written only when adding, so the numbers taken by an edit
+                    ' are never stored.
+                    Me.MyBllParameter.Update(MyMdlParameter)
+                Catch
+                    MdlCustomer.ShouldReceipt = CustomerShouldReceipt
+                    Me.MyBllCustomer.Update(MdlCustomer)
+                    Throw
+                End Try
                 '下面更新库存表
                 If MyMdlParameter.UseAutoStock Then
                     Dim MyBllStockWareOut As New MELSALIN.BLL.StockWareOut()

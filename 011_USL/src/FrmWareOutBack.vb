@@ -477,16 +477,22 @@ FillError:
         Try
             If Me.isAdding Then
                 MyBllCustomer.Update(MdlCustomer)
-                BllWareOutBack.Add(MdlWareOutBack)
-                Dim ModelDetail As New Model.WareOutBackDetail
-                For Each ModelDetail In tblWareOutBackDetail
-                    BllWareOutBackDetail.Add(ModelDetail)
-                Next
-                BllmdlCustomerMoney.Add(MdlReceiptMoney)
-                Thread.Sleep(2)
-                BllmdlCustomerMoney.Add(MdlPayMoney)
-                ' The ID counters are written back only when adding.
-                MyBllParameter.Update(MdlParameter)
+                Try
+                    BllWareOutBack.Add(MdlWareOutBack)
+                    Dim ModelDetail As New Model.WareOutBackDetail
+                    For Each ModelDetail In tblWareOutBackDetail
+                        BllWareOutBackDetail.Add(ModelDetail)
+                    Next
+                    BllmdlCustomerMoney.Add(MdlReceiptMoney)
+                    Thread.Sleep(2)
+                    BllmdlCustomerMoney.Add(MdlPayMoney)
+                    ' The ID counters are written back only when adding.
+                    MyBllParameter.Update(MdlParameter)
+                Catch
+                    MdlCustomer.ShouldReceipt = ReSaveShouldMoney
+                    MyBllCustomer.Update(MdlCustomer)
+                    Throw
+                End Try
                 ' Stock is touched only when the UseAutoStock parameter is on.
                 If MdlParameter.UseAutoStock Then
                     Dim StockWareIn As New BLL.StockWareIn
