@@ -138,8 +138,8 @@ namespace MELSALIN.Common
 			"1010100101010000214",	//2010年
 			"1011010010100000203",	//2011年
 		};
-		//一年的信息使用19个字符排列，0..11 每一位的0或1表示农历该月天数（0：29天；1：30天）；
-		//12 闰月大小（1为30天，0为29天）；13..14 农历年闰几月（0表示不闰月）；15..16 农历正月初一对应的公历月；17..18 对应的公历日
+		//一年的信息使用19个字符排列，0..12 按月序每一位的0或1表示农历该月天数（0：29天；1：30天），闰月紧跟在它所闰的月之后，无闰月时第12位为0；
+		//13..14 农历年闰几月（0表示不闰月）；15..16 农历正月初一对应的公历月；17..18 对应的公历日
 		private static string[] m_str天干地支表; //十天干和十二地支表
 		/// <summary>
 		/// The order matters because GetChineseAnimal indexes this string by (year - 4) % 12.
@@ -210,17 +210,17 @@ namespace MELSALIN.Common
 
 			i农历月 = 1;
 			i农历日 = 1;
+			int i本年闰月 = System.Convert.ToInt32(m_str农历日历表[i农历年 - m_i最小公历年份].Substring(13, 2));
 			// This walks forward one day at a time from New Year's day. A month ends when the day
 			// count reaches 30 plus its bit, so a 0 bit gives 29 days and a 1 bit gives 30.
 			for (int i = 0; i < i两者相差天数; i++)
 			{
 				i农历日++;
 				// When the month numbered by characters 13..14 ends, the flag is set and the month
-				// number is kept. The next run of days is then the leap month, and its end is also
-				// tested against character 12.
-				if ((i农历日 ==
-					(30 + System.Convert.ToInt32(m_str农历日历表[i农历年 - m_i最小公历年份].Substring(i农历月 - 1, 1)))
-					|| (b是否本年的闰月 && (i农历日 == 30 + System.Convert.ToInt32(m_str农历日历表[i农历年 - m_i最小公历年份].Substring(12, 1))))))
+				// number is kept. The next run of days is then the leap month. The bits run in
+				// calendar order, so the leap month and every month after it read one bit further on.
+				if (i农历日 ==
+					(30 + System.Convert.ToInt32(m_str农历日历表[i农历年 - m_i最小公历年份].Substring(i农历月 - 1 + (i本年闰月 > 0 && (b是否本年的闰月 || i农历月 > i本年闰月) ? 1 : 0), 1))))
 				{
 					//如果到了本月最大一天 或者 到了闰月的最大值
 					if (!b是否本年的闰月 &&

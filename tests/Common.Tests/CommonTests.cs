@@ -53,6 +53,15 @@ namespace Common.Tests
         }
 
         [Fact]
+        public void ChineseCalender_LeapMonthAndTheMonthsAfterItKeepTheirOwnLength()
+        {
+            // 1952 年五月 29 天，闰五月 30 天（公历 6 月 22 日至 7 月 21 日）
+            Assert.Equal("1952五三十", ChineseCalenderInf.GetChineseCalender(new System.DateTime(1952, 7, 21)));
+            // 1998 年闰五月之后的六月 30 天，公历 8 月 21 日是六月三十
+            Assert.Equal("1998六三十", ChineseCalenderInf.GetChineseCalender(new System.DateTime(1998, 8, 21)));
+        }
+
+        [Fact]
         public void ConvertMoneyToUpper_ZerosInsideTheAmount()
         {
             Assert.Equal("壹佰贰拾叁元肆角伍分", StringPlus.ConvertMoneyToUpper(123.45m));
