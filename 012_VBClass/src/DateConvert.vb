@@ -101,7 +101,7 @@ Public Class DateConvert
         Dim nTotalDays, nTemp As Integer
         Dim GLDate As Date, nLeapMonth As Integer
         init()
-        GLDate = m & "/" & d & "/" & Y
+        GLDate = DateSerial(Y, m, d)
         mvarsYear = Y
         mvarsMonth = m
         mvarsDay = d

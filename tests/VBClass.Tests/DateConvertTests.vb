@@ -9,6 +9,17 @@ Public Class DateConvertTests
     End Sub
 
     <Fact>
+    Public Sub SolarToLunar_UnderADayFirstCulture()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Assert.Equal("2023-03-01", New VBClass.DateConvert().公历2农历(#4/20/2023#))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LunarToSolar_NewYear()
         Assert.Equal("2024-02-10", New VBClass.DateConvert().农历2公历(#1/1/2024#))
     End Sub
