@@ -141,7 +141,8 @@ Public Class MyDatePicker
                     End If
                 Case StrLunarCalendar_Caption
                     ' Field positions follow the yyyy-MM-dd mask: year in chars 1-4, month in 6-7,
-                    ' day in 9-10. Val of an unfilled "__" gives 0.
+                    ' day in 9-10. Placeholders are read as the zeros that validation then stores.
+                    StrDate = StrDate.Replace("_", "0")
                     YearOfChinese = Val(Mid(StrDate, 1, 4))
                     MonthOfChinese = Val(Mid(StrDate, 6, 2))
                     DayOfChinese = Val(Mid(StrDate, 9, 2))
@@ -165,7 +166,7 @@ Public Class MyDatePicker
         End Try
 
     End Function
-    Private Sub DateEdit_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DateEdit.KeyPress
+    Private Sub DateEdit_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DateEdit.KeyPress, ButtonEdit.KeyPress
         RaiseEvent MyDateTextKeypress(sender, e)
     End Sub
     Private Sub MyDatePicker_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged

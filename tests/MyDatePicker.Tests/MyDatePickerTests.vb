@@ -64,4 +64,27 @@ Public Class MyDatePickerTests
         Assert.False(picker.Text_IsRight)
         picker.FindForm().Close()
     End Sub
+
+    <Fact>
+    Public Sub LunarDateWithPlaceholdersIsCheckedAsItIsStored()
+        Dim other As Button = Nothing
+        Dim picker = ShowPicker(other)
+        picker.Text_DateType = Global.MyDatePicker.CalendarType.LunarCalendar
+        ' 占位符补零后是 2023-10-30，而农历2023年第10个月（九月）只有29天
+        EnterDate(picker, other, "2023-1_-3_")
+        Assert.False(picker.Text_IsRight)
+        picker.FindForm().Close()
+    End Sub
+
+    <Fact>
+    Public Sub KeysTypedInTheDateBoxReachMyDateTextKeypress()
+        Dim other As Button = Nothing
+        Dim picker = ShowPicker(other)
+        Dim typed As String = ""
+        AddHandler picker.MyDateTextKeypress, Sub(s As Object, e As KeyPressEventArgs) typed &= e.KeyChar
+        ' 输入框收到一次按键，和用户在框里键入时一样
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(picker.Controls("ButtonEdit"), New Object() {New KeyPressEventArgs("2"c)})
+        Assert.Equal("2", typed)
+        picker.FindForm().Close()
+    End Sub
 End Class
