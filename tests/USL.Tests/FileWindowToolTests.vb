@@ -223,7 +223,9 @@ Public Class FileWindowToolTests
                         UiRunner.Find(Of CheckBox)(f, "ChkServer").Checked = server
                         Dim yes As Button = UiRunner.Find(Of Button)(f, "BtnYes")
                         yes.PerformClick()
-                        Assert.True(r.WaitFor(Function() yes.Enabled AndAlso r.Captions.Count > answered + If(TypeOf f Is USL.FrmDataRestore, 1, 0)))
+                        ' 关闭会中止仍在运行的备份/恢复线程，所以等线程结束再关
+                        Dim job As FieldInfo = f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).First(Function(fi) fi.FieldType Is GetType(Threading.Thread))
+                        Assert.True(r.WaitFor(Function() yes.Enabled AndAlso r.Captions.Count > answered + If(TypeOf f Is USL.FrmDataRestore, 1, 0) AndAlso Not CType(job.GetValue(f), Threading.Thread).IsAlive))
                         UiRunner.Find(Of Button)(f, "BtnClose").PerformClick()
                     End Sub)
     End Sub
